@@ -6,9 +6,9 @@ Imports System.Management
 
 Partial Module Skin_Module
 
-#Region "GIGABYTE_USB_Patch"
+#Region "NORRANO_USB_Patch"
 
-    Private Sub GIGABYTE_USB_PowerOn_Patch_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub NORRANO_USB_PowerOn_Patch_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Click_Path_USB_PowerOn_Patch = Current_Drive & Path_USB_PowerOn_Patch
             File_Wait_and_Exit(Click_Path_USB_PowerOn_Patch)
@@ -18,12 +18,12 @@ Partial Module Skin_Module
         Click_Path_USB_PowerOn_Patch = ""
     End Sub
 
-    Private Sub GIGABYTE_USB_Patch_CheckBox_Click(sender As Object, e As EventArgs)
+    Private Sub NORRANO_USB_Patch_CheckBox_Click(sender As Object, e As EventArgs)
         Try
-            If GIGABYTE_USB_Patch_CheckBox.Checked Then
-                GIGABYTE_USB_Patch_CheckBox.Checked = True
+            If NORRANO_USB_Patch_CheckBox.Checked Then
+                NORRANO_USB_Patch_CheckBox.Checked = True
             Else
-                GIGABYTE_USB_Patch_CheckBox.Checked = False
+                NORRANO_USB_Patch_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
@@ -81,24 +81,24 @@ Partial Module Skin_Module
     End Sub
 
 #End Region
-#Region "GIGABYTE_Management_UI"
+#Region "NORRANO_Management_UI"
 
-    Private Sub GIGABYTE_Management_UI_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub NORRANO_Management_UI_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Click_Path_GIGABYTE_Management_UI = Current_Drive & Path_GIGABYTE_Management_UI
-            File_Wait_and_Exit(Click_Path_GIGABYTE_Management_UI)
+            Click_Path_NORRANO_Management_UI = Current_Drive & Path_NORRANO_Management_UI
+            File_Wait_and_Exit(Click_Path_NORRANO_Management_UI)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_GIGABYTE_Management_UI = ""
+        Click_Path_NORRANO_Management_UI = ""
     End Sub
 
-    Private Sub GIGABYTE_Management_UI_CheckBox_Click(sender As Object, e As EventArgs)
+    Private Sub NORRANO_Management_UI_CheckBox_Click(sender As Object, e As EventArgs)
         Try
-            If GIGABYTE_Management_UI_CheckBox.Checked Then
-                GIGABYTE_Management_UI_CheckBox.Checked = True
+            If NORRANO_Management_UI_CheckBox.Checked Then
+                NORRANO_Management_UI_CheckBox.Checked = True
             Else
-                GIGABYTE_Management_UI_CheckBox.Checked = False
+                NORRANO_Management_UI_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
@@ -106,24 +106,24 @@ Partial Module Skin_Module
     End Sub
 
 #End Region
-#Region "GIGABYTE_Management_CMD"
+#Region "NORRANO_Management_CMD"
 
-    Private Sub GIGABYTE_Management_CMD_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub NORRANO_Management_CMD_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Click_Path_GIGABYTE_Management_CMD = Current_Drive & Path_GIGABYTE_Management_CMD
-            File_Wait_and_Exit(Click_Path_GIGABYTE_Management_CMD)
+            Click_Path_NORRANO_Management_CMD = Current_Drive & Path_NORRANO_Management_CMD
+            File_Wait_and_Exit(Click_Path_NORRANO_Management_CMD)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_GIGABYTE_Management_CMD = ""
+        Click_Path_NORRANO_Management_CMD = ""
     End Sub
 
-    Private Sub GIGABYTE_Management_CMD_CheckBox_Click(sender As Object, e As EventArgs)
+    Private Sub NORRANO_Management_CMD_CheckBox_Click(sender As Object, e As EventArgs)
         Try
-            If GIGABYTE_Management_CMD_CheckBox.Checked Then
-                GIGABYTE_Management_CMD_CheckBox.Checked = True
+            If NORRANO_Management_CMD_CheckBox.Checked Then
+                NORRANO_Management_CMD_CheckBox.Checked = True
             Else
-                GIGABYTE_Management_CMD_CheckBox.Checked = False
+                NORRANO_Management_CMD_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString)

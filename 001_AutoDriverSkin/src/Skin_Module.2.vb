@@ -41,7 +41,7 @@ Partial Module Skin_Module
 
     Public Sub Form_skin()
         Form1.ShowIcon = False
-        Form1.BackgroundImage = My.Resources.GIGABYTE
+        Form1.BackgroundImage = My.Resources.NORRANO
         Form1.BackgroundImageLayout = ImageLayout.None
         Form1.BackColor = Color.Black
         Form1.ForeColor = Color.Yellow
