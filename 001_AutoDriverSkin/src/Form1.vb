@@ -119,6 +119,13 @@ Public Structure SYSTEM_INFO
             End If
         Next
 
+        OS_Driver_File_Path = Current_Drive & "\" & fname
+        If IO.File.Exists(OS_Driver_File_Path) Then
+            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path)
+        Else
+            MsgBox("Driver CD Lost File or not a valid file or directory")
+            Environment.Exit(Environment.ExitCode)
+        End If
         Dim InstallConfigFile = New System.IO.StreamReader(Current_Drive & "\" & fname)
         Dim oLines As New ArrayList
         Do
@@ -135,13 +142,6 @@ Public Structure SYSTEM_INFO
                 Platform_Name = String_Buffer
             End If
         Loop Until Scan_Line = Nothing
-        OS_Driver_File_Path = Current_Drive & "\" & fname
-        If IO.File.Exists(OS_Driver_File_Path) Then
-            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path)
-        Else
-            MsgBox("Driver CD Lost File or not a valid file or directory")
-            Environment.Exit(Environment.ExitCode)
-        End If
 
         Dim strFiles() As String = Directory.GetFiles(Current_Drive & "\", fname, SearchOption.TopDirectoryOnly)
         Dim i2 As Integer
