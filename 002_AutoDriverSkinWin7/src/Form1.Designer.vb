@@ -25,7 +25,7 @@ Partial Class Form1
         '
         'PictureBox1
         '
-        Me.PictureBox1.Image = Global.AutoDriverSkinWin7.My.Resources.Resources.GIGABYTE
+        Me.PictureBox1.Image = Global.AutoDriverSkinWin7.My.Resources.Resources.NORRANO
         Me.PictureBox1.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(347, 89)

@@ -143,6 +143,16 @@ Structure SYSTEM_INFO
                 ItemFile_Name = "ProjectItem.ini"
             End If
         Next
+        OS_Driver_File_Path = Current_Drive + "\" + ItemFile_Name
+        Dim File_Error As String = "Driver CD Lost File or not a valid file or directory"
+
+        If System.IO.File.Exists(OS_Driver_File_Path) Then
+            ''open the seleted ini file
+            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path)
+        Else
+            MsgBox(File_Error)
+            System.Environment.Exit(System.Environment.ExitCode)
+        End If
         Dim srReader As New System.IO.StreamReader(Current_Drive + "\" + ItemFile_Name)
         Dim ReadLine_Array As New ArrayList()
 
@@ -164,16 +174,6 @@ Structure SYSTEM_INFO
 
         Loop Until Scan_Line = Nothing
 
-        OS_Driver_File_Path = Current_Drive + "\" + ItemFile_Name
-        Dim File_Error As String = "Driver CD Lost File or not a valid file or directory"
-
-        If System.IO.File.Exists(OS_Driver_File_Path) Then
-            ''open the seleted ini file
-            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path)
-        Else
-            MsgBox(File_Error)
-            System.Environment.Exit(System.Environment.ExitCode)
-        End If
         Dim File_array As String()
         File_array = IO.Directory.GetFiles(Current_Drive + "\", ItemFile_Name, SearchOption.TopDirectoryOnly)
 

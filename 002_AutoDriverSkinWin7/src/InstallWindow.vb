@@ -38,7 +38,7 @@ Public Class InstallWindow
         ' Set at load time, overriding the border, colours and fonts set in the designer.
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
 
-        Me.BackgroundImage = My.Resources.GIGABYTE
+        Me.BackgroundImage = My.Resources.NORRANO
         Me.BackgroundImageLayout = ImageLayout.None
         Me.BackColor = Drawing.Color.Black
         Label1.Text = ""

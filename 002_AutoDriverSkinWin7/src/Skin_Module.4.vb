@@ -166,7 +166,7 @@ Partial Module Skin_Module
                     MicroSoft_ME_HotFix_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*USB Power-On Patch*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "USB Power-On Patch VIDDID:".Length
-                    NORRANO_USB_PowerOn_Patch_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                    GIGABYTE_USB_PowerOn_Patch_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*NFC Utility*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "NFC Utility VIDDID:".Length
                     NFC_Utility_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -175,10 +175,10 @@ Partial Module Skin_Module
                     MicroSoft_DotNet_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Management Utility -UI*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Management Utility -UI VIDDID:".Length
-                    NORRANO_Management_UI_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                    GIGABYTE_Management_UI_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Management Utility -cmd*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Management Utility -cmd VIDDID:".Length
-                    NORRANO_Management_CMD_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                    GIGABYTE_Management_CMD_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Intel MBI*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Intel MBI VIDDID:".Length
                     Intel_MBI_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)

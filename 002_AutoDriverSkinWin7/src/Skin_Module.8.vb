@@ -429,8 +429,7 @@ Partial Module Skin_Module
 
     ''' <summary>
     ''' The fields this button uses, Click_Path_USB_PowerOn_Patch and Path_USB_PowerOn_Patch, drop
-    ''' the NORRANO prefix. Its checkbox is NORRANO_USB_Patch_CheckBox, so the names do not line
-    ''' up one to one.
+    ''' the vendor prefix that the button's and the check box handler's names carry.
     ''' </summary>
     Private Sub NORRANO_USB_PowerOn_Patch_Button_Click(sender As System.Object, e As System.EventArgs)
         Try
@@ -444,10 +443,10 @@ Partial Module Skin_Module
 
     Private Sub NORRANO_USB_Patch_CheckBox_Click(sender As System.Object, e As System.EventArgs)
         Try
-            If NORRANO_USB_Patch_CheckBox.Checked = True Then
-                NORRANO_USB_Patch_CheckBox.Checked = True
+            If GIGABYTE_USB_Patch_CheckBox.Checked = True Then
+                GIGABYTE_USB_Patch_CheckBox.Checked = True
             Else
-                NORRANO_USB_Patch_CheckBox.Checked = False
+                GIGABYTE_USB_Patch_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString)

@@ -37,11 +37,11 @@ Partial Module Skin_Module
             ' Current_Drive and the path are joined with no separator, so each Path_ value must
             ' start with a backslash; "D:" + "\User Manual" gives "D:\User Manual". If the path
             ' was never set, VB treats Nothing as an empty string and only the drive is passed.
-            Click_Path_NORRANO_Management_UI = Current_Drive + Path_NORRANO_Management_UI
+            Click_Path_GIGABYTE_Management_UI = Current_Drive + Path_GIGABYTE_Management_UI
             ' This runs on the UI thread, so the menu handles no other click until the call
             ' returns. Any exception it throws is shown in a message box rather than ending the
             ' program.
-            File_Wait_and_Exit(Click_Path_NORRANO_Management_UI)
+            File_Wait_and_Exit(Click_Path_GIGABYTE_Management_UI)
         Catch ex As Exception
             ' The message text alone is shown. The full path that failed is not included in the
             ' message box.
@@ -49,7 +49,7 @@ Partial Module Skin_Module
         End Try
         ' This runs after the Catch, so the full path is cleared whether the launch succeeded or
         ' failed.
-        Click_Path_NORRANO_Management_UI = ""
+        Click_Path_GIGABYTE_Management_UI = ""
     End Sub
 
     ''' <summary>
@@ -58,10 +58,10 @@ Partial Module Skin_Module
     ''' </summary>
     Private Sub NORRANO_Management_UI_CheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            If NORRANO_Management_UI_CheckBox.Checked Then
-                NORRANO_Management_UI_CheckBox.Checked = True
+            If GIGABYTE_Management_UI_CheckBox.Checked Then
+                GIGABYTE_Management_UI_CheckBox.Checked = True
             Else
-                NORRANO_Management_UI_CheckBox.Checked = False
+                GIGABYTE_Management_UI_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
@@ -72,20 +72,20 @@ Partial Module Skin_Module
 #Region "NORRANO_Management_CMD_CheckBox"
     Private Sub NORRANO_Management_CMD_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Click_Path_NORRANO_Management_CMD = Current_Drive + Path_NORRANO_Management_CMD
-            File_Wait_and_Exit(Click_Path_NORRANO_Management_CMD)
+            Click_Path_GIGABYTE_Management_CMD = Current_Drive + Path_GIGABYTE_Management_CMD
+            File_Wait_and_Exit(Click_Path_GIGABYTE_Management_CMD)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_NORRANO_Management_CMD = ""
+        Click_Path_GIGABYTE_Management_CMD = ""
     End Sub
 
     Private Sub NORRANO_Management_CMD_CheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            If NORRANO_Management_CMD_CheckBox.Checked Then
-                NORRANO_Management_CMD_CheckBox.Checked = True
+            If GIGABYTE_Management_CMD_CheckBox.Checked Then
+                GIGABYTE_Management_CMD_CheckBox.Checked = True
             Else
-                NORRANO_Management_CMD_CheckBox.Checked = False
+                GIGABYTE_Management_CMD_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
