@@ -9,6 +9,7 @@ Imports System.Reflection
 Public Class ProgramRun
     Inherits MarshalByRefObject
 
+    Private Shared ReadOnly SeededRegistry As String = Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH")
     Private ReadOnly Shown As New List(Of String)
     Private MainForm As Form
 
@@ -30,12 +31,18 @@ Public Class ProgramRun
         Directory.CreateDirectory(dvd)
         Process.Start("cp", "-r """ & Path.Combine(top, "stubs", "dvd") & "/."" """ & here & "/."" """ & dvd & """").WaitForExit()
         If prepare IsNot Nothing Then prepare(dvd)
+        ' A registry of its own, as each run stands for one machine.
+        Dim registry = dvd & "-registry"
+        Process.Start("cp", "-r """ & SeededRegistry & """ """ & registry & """").WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", registry)
         Dim domain = AppDomain.CreateDomain(dvd, Nothing, New AppDomainSetup With {.ApplicationBase = dvd})
         Return CType(domain.CreateInstanceAndUnwrap(GetType(ProgramRun).Assembly.FullName, GetType(ProgramRun).FullName), ProgramRun)
     End Function
 
     ''' <summary>Shows the program's main form, its Load running as at a start.</summary>
-    Public Sub Start(program As String)
+    Public Sub Start()
+        ' The program under test: the test project's root namespace less ".Tests".
+        Dim program = GetType(ProgramRun).Namespace.Replace(".Tests", "")
         Dim forms = Assembly.Load(program).GetType(program & ".My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
         MainForm = CType(forms.GetType().GetProperty("Form1").GetValue(forms), Form)
         MainForm.Show()
@@ -63,6 +70,59 @@ Public Class ProgramRun
     Public Function Messages() As String()
         Return Shown.ToArray()
     End Function
+
+    ''' <summary>The control dx to the side of the label that shows caption, on its row.</summary>
+    Private Function Beside(caption As String, dx As Integer) As Control
+        Dim label = MainForm.Controls.OfType(Of Label)().First(Function(c) c.Text = caption)
+        Return MainForm.Controls.Cast(Of Control)().First(Function(c) c.Left = label.Left + dx AndAlso Math.Abs(c.Top - label.Top) <= 5)
+    End Function
+
+    Private Shared Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Clicks the install icon of an entry, as a user does.</summary>
+    Public Sub ClickIcon(caption As String)
+        Click(Beside(caption, 195))
+        Pump(200)
+    End Sub
+
+    ''' <summary>Clicks a label-button, as a user does.</summary>
+    Public Sub ClickLabel(caption As String)
+        Click(MainForm.Controls.OfType(Of Label)().First(Function(c) c.Text = caption))
+        Pump(200)
+    End Sub
+
+    ''' <summary>Clicks the check box of an entry, as a user does.</summary>
+    Public Sub ClickBox(caption As String)
+        Click(Beside(caption, -15))
+        Pump(200)
+    End Sub
+
+    ''' <summary>The entries whose check boxes are checked.</summary>
+    Public Function Checked() As String()
+        Return MainForm.Controls.OfType(Of Label)().Where(Function(l) MainForm.Controls.OfType(Of CheckBox)().Any(
+            Function(c) c.Checked AndAlso c.Left = l.Left - 15 AndAlso c.Top = l.Top)).Select(Function(l) l.Text).ToArray()
+    End Function
+
+    ''' <summary>Whether a form of the program, by name, is open and visible.</summary>
+    Public Function IsShown(name As String) As Boolean
+        Return Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Name = name AndAlso f.Visible)
+    End Function
+
+    ''' <summary>A value of this run's registry under HKEY_LOCAL_MACHINE, as text.</summary>
+    Public Function RegistryValue(key As String, name As String) As String
+        Using found = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key)
+            Return If(found Is Nothing, Nothing, CStr(found.GetValue(name)))
+        End Using
+    End Function
+
+    ''' <summary>Writes a value into this run's registry under HKEY_LOCAL_MACHINE.</summary>
+    Public Sub SetRegistryValue(key As String, name As String, value As Object)
+        Using created = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(key)
+            created.SetValue(name, value)
+        End Using
+    End Sub
 
     ''' <summary>The texts of the main form's visible labels, from top to bottom, left to right.</summary>
     Public Function Labels() As String()

@@ -238,7 +238,7 @@ Partial Module Skin_Module
 #End Region
 
 #Region "Global Function"
-    Public Asmedia_SATA_Exist As String
+    Public Asmedia_SATA_Exist As Integer = 0
     Public Driver_Path As String
     Public Silent_Command As String
     Public export_Command As String

@@ -88,7 +88,21 @@ Partial Module Skin_Module
                 Build_One_Key_Install_TextBox.ForeColor = Color.DarkGray
                 Build_One_Key_Install_TextBox.AutoSize = True
                 Form1.Controls.Add(Build_One_Key_Install_TextBox)
+                One_Key_Install_CheckBox.Name = "One_Key_Install_CheckBox"
+                One_Key_Install_CheckBox.Location = New System.Drawing.Point(15, 100)
+                One_Key_Install_CheckBox.AutoSize = True
+                Form1.Controls.Add(One_Key_Install_CheckBox)
+                AddHandler One_Key_Install_CheckBox.Click, AddressOf One_Key_Install_CheckBox_Click
             End If
+            Dim Manual_Button As New Label
+            Manual_Button.Name = "Manual_Button"
+            Manual_Button.Text = "Manual"
+            Manual_Button.Font = New System.Drawing.Font("Arial", 10)
+            Manual_Button.ForeColor = Color.White
+            Manual_Button.Location = New System.Drawing.Point(650, 40)
+            Manual_Button.AutoSize = True
+            Form1.Controls.Add(Manual_Button)
+            AddHandler Manual_Button.Click, AddressOf Manual_Button_Click
             ' Do ... Loop Until tests at the bottom, so the body runs once more for the line that
             ' ends the loop: either OS_Name & "End" or Nothing at end of stream. Neither can match
             ' a driver pattern, since every pattern needs OS_Name followed directly by an

@@ -60,7 +60,21 @@ Partial Module Skin_Module
                 Build_One_Key_Install_TextBox.ForeColor = Color.DarkGray
                 Build_One_Key_Install_TextBox.AutoSize = True
                 Form1.Controls.Add(Build_One_Key_Install_TextBox)
+                One_Key_Install_CheckBox.Name = "One_Key_Install_CheckBox"
+                One_Key_Install_CheckBox.Location = New System.Drawing.Point(15, 100)
+                One_Key_Install_CheckBox.AutoSize = True
+                Form1.Controls.Add(One_Key_Install_CheckBox)
+                AddHandler One_Key_Install_CheckBox.Click, AddressOf One_Key_Install_CheckBox_Click
             End If
+            Dim Manual_Button As New Label
+            Manual_Button.Name = "Manual_Button"
+            Manual_Button.Text = "Manual"
+            Manual_Button.Font = New System.Drawing.Font("Arial", 10)
+            Manual_Button.ForeColor = Color.White
+            Manual_Button.Location = New System.Drawing.Point(650, 40)
+            Manual_Button.AutoSize = True
+            Form1.Controls.Add(Manual_Button)
+            AddHandler Manual_Button.Click, AddressOf Manual_Button_Click
             Build_Model_Label.Name = "Model_Label"
             Build_Model_Label.Text = "Model Name: " & Model_Name()
             Build_Model_Label.Font = New System.Drawing.Font("Arial", 10)

@@ -167,7 +167,7 @@ Partial Module Skin_Module
     ''' This is a String, not a Boolean, so any test on it compares text. It is Nothing until
     ''' assigned.
     ''' </summary>
-    Public Asmedia_SATA_Exist As String
+    Public Asmedia_SATA_Exist As Integer = 0
 
 
     ''' <summary>
