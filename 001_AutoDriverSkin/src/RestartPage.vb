@@ -42,6 +42,7 @@ Public Class RestartPage
         'RestartPage
         '
         Me.BackColor = System.Drawing.Color.Black
+        Me.ForeColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(380, 150)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Restart_Button)
