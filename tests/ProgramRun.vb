@@ -58,7 +58,7 @@ Public Class ProgramRun
         Next
     End Sub
 
-    Public Sub Pump(milliseconds As Integer)
+    Private Sub Pump(milliseconds As Integer)
         Dim until = DateTime.Now.AddMilliseconds(milliseconds)
         While DateTime.Now < until
             Application.DoEvents()
@@ -84,12 +84,6 @@ Public Class ProgramRun
     ''' <summary>Clicks the install icon of an entry, as a user does.</summary>
     Public Sub ClickIcon(caption As String)
         Click(Beside(caption, 195))
-        Pump(200)
-    End Sub
-
-    ''' <summary>Clicks a label-button, as a user does.</summary>
-    Public Sub ClickLabel(caption As String)
-        Click(MainForm.Controls.OfType(Of Label)().First(Function(c) c.Text = caption))
         Pump(200)
     End Sub
 
@@ -124,7 +118,7 @@ Public Class ProgramRun
         End Using
     End Sub
 
-    ''' <summary>The texts of the main form's visible labels, from top to bottom, left to right.</summary>
+    ''' <summary>The texts of the main form's visible labels, column by column from the left.</summary>
     Public Function Labels() As String()
         Return MainForm.Controls.OfType(Of Label)().Where(Function(c) c.Visible AndAlso c.Text.Trim() <> "").
             OrderBy(Function(c) c.Left).ThenBy(Function(c) c.Top).Select(Function(c) c.Text).Distinct().ToArray()
