@@ -82,6 +82,8 @@ Partial Module Skin_Module
             Build_Model_Label.ForeColor = Color.White
             Build_Model_Label.AutoSize = True
             Form1.Controls.Add(Build_Model_Label)
+            ' On a Celeron CPU the Celeron ME line is used, on any other CPU the plain one.
+            Dim Intel_ME_Key As String = If(CPU_Info() Like "*Celeron*", "Intel ME driver (For Celeron CPU)", "Intel ME")
             Do
                 Scan_Line = reader.ReadLine()
                 ' The version must be read before any driver line: every driver offset adds
@@ -123,8 +125,7 @@ Partial Module Skin_Module
                 Draw_Driver_Item(OS_Name, Intel_USB3Item_Exist, "Intel USB 3.0", "Intel USB 3.0", Path_Intel_USB3, Build_Intel_USB3_Label, Build_Intel_USB3_Button, AddressOf Intel_USB3_Button_Click, Intel_USB3_CheckBox, AddressOf Intel_USB3_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, Etron_USB3Item_Exist, "Etron USB 3.0", "Etron USB 3.0", Path_Etron_USB3, Build_Etron_USB3_Label, Build_Etron_USB3_Button, AddressOf Etron_USB3_Button_Click, Etron_USB3_CheckBox, AddressOf Etron_USB3_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, Intel_ME_SPS_driverItem_Exist, "Intel ME driver (SPS support)", "Intel ME SPS", Path_Intel_ME_SPS, Build_Intel_ME_SPS_Label, Build_Intel_ME_SPS_Button, AddressOf Intel_ME_SPS_Button_Click)
-                ' On a Celeron CPU the Celeron ME line is used, on any other CPU the plain one.
-                Draw_Driver_Item(OS_Name, Intel_ME_driverItem_Exist, If(CPU_Info() Like "*Celeron*", "Intel ME driver (For Celeron CPU)", "Intel ME"), "Intel ME", Path_Intel_ME, Build_Intel_ME_Label, Build_Intel_ME_Button, AddressOf Intel_ME_Button_Click, Intel_ME_CheckBox, AddressOf Intel_ME_CheckBox_Click)
+                Draw_Driver_Item(OS_Name, Intel_ME_driverItem_Exist, Intel_ME_Key, "Intel ME", Path_Intel_ME, Build_Intel_ME_Label, Build_Intel_ME_Button, AddressOf Intel_ME_Button_Click, Intel_ME_CheckBox, AddressOf Intel_ME_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, Mar_RAIDItem_Exist, "Marvell Raid", "Marvell Raid", Path_Marvell_RAID, Build_Marvell_RAID_Label, Build_Marvell_RAID_Button, AddressOf Marvell_RAID_Button_Click)
                 Draw_Driver_Item(OS_Name, Mar_RAID_UtilityItem_Exist, "Marvell Raid Utility", "Marvell Raid Utility", Path_Marvell_RAID_Uty, Build_Marvell_RAID_Uty_Label, Build_Marvell_RAID_Uty_Button, AddressOf Marvell_RAID_Uty_Button_Click)
                 Draw_Driver_Item(OS_Name, LSI_SAS_RAIDItem_3008_Exist, "LSI SAS RAID (SAS3008)", "LSI SAS RAID", Path_LSI_SAS_RAID_3008, Build_LSI_SAS_Label, Build_LSI_SAS_Button, AddressOf LSI_RAID_3008_Button_Click)
