@@ -48,8 +48,10 @@ Public Class InstallTests
         Assert.Empty(run.Messages())
         Assert.Equal({"/Win7x64/USB3/setup.exe -s"}, Ran(dvd))
         Assert.Null(run.RegistryValue("SOFTWARE\InstallRun", "Step"))
-        Assert.Null(run.RegistryValue("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", "DriverInstall"))
-        Assert.Equal("1", run.RegistryValue("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Policies\System", "EnableLUA"))
+        ' The branch the program takes on this machine: Wow6432Node on x64, the plain keys elsewhere.
+        Dim windows = If(Form1.IsPlatformX64(), "SOFTWARE\Wow6432Node", "SOFTWARE") & "\Microsoft\Windows\CurrentVersion"
+        Assert.Null(run.RegistryValue(windows & "\Run", "DriverInstall"))
+        Assert.Equal("1", run.RegistryValue(windows & "\Policies\System", "EnableLUA"))
         Assert.True(run.IsShown("RestartPage"))
     End Sub
 
