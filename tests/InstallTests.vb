@@ -25,15 +25,24 @@ Public Class InstallTests
         Assert.Equal({"/Win7x64/Intel Chipset/setup.exe "}, Ran(dvd))
     End Sub
 
+    ''' <summary>The key of Windows' Run entry and UAC setting, on the branch the program takes on this machine.</summary>
+    Private Shared Function WindowsKey() As String
+        Return If(Form1.IsPlatformX64(), "SOFTWARE\Wow6432Node", "SOFTWARE") & "\Microsoft\Windows\CurrentVersion"
+    End Function
+
     <Fact>
-    Public Sub OneKeyInstall_WithNothingChecked_SaysSo()
+    Public Sub OneKeyInstall_WithNothingChecked_SaysSoAndLeavesTheMachineAsItWas()
         Dim run = ProgramRun.Create()
+        run.SetRegistryValue(WindowsKey() & "\Policies\System", "EnableLUA", 0)
         run.Start()
         For Each entry In run.Checked()
             run.ClickBox(entry)
         Next
         run.ClickIcon("One Key Installation")
         Assert.Equal({"No Driver Be Selected!!"}, run.Messages())
+        Assert.Null(run.RegistryValue("SOFTWARE\InstallRun", "Step"))
+        Assert.Null(run.RegistryValue(WindowsKey() & "\Run", "DriverInstall"))
+        Assert.Equal("0", run.RegistryValue(WindowsKey() & "\Policies\System", "EnableLUA"))
     End Sub
 
     <Fact>
@@ -48,23 +57,30 @@ Public Class InstallTests
         Assert.Empty(run.Messages())
         Assert.Equal({"/Win7x64/USB3/setup.exe -s"}, Ran(dvd))
         Assert.Null(run.RegistryValue("SOFTWARE\InstallRun", "Step"))
-        ' The branch the program takes on this machine: Wow6432Node on x64, the plain keys elsewhere.
-        Dim windows = If(Form1.IsPlatformX64(), "SOFTWARE\Wow6432Node", "SOFTWARE") & "\Microsoft\Windows\CurrentVersion"
-        Assert.Null(run.RegistryValue(windows & "\Run", "DriverInstall"))
-        Assert.Equal("1", run.RegistryValue(windows & "\Policies\System", "EnableLUA"))
+        Assert.Null(run.RegistryValue(WindowsKey() & "\Run", "DriverInstall"))
+        Assert.Equal("1", run.RegistryValue(WindowsKey() & "\Policies\System", "EnableLUA"))
         Assert.True(run.IsShown("RestartPage"))
     End Sub
 
     <Fact>
     Public Sub Start_AfterARestart_ResumesAtTheSavedStepWithTheSavedSelection()
+        ' The GeForce entry's item and step: the last step of 002, one past 50 in 001.
+        Dim nvidia = If(GetType(Form1).Namespace = "AutoDriverSkin", 51, 52)
         Dim dvd As String = Nothing
-        Dim run = ProgramRun.Create(Sub(d) dvd = d)
-        ' Chipset (1) was installed before the restart; USB 3.0 (43) is still to come.
-        run.SetRegistryValue("SOFTWARE\InstallRun", "Items", "Item,1,43")
-        run.SetRegistryValue("SOFTWARE\InstallRun", "Step", 2)
+        Dim run = ProgramRun.Create(Sub(d)
+                                        dvd = d
+                                        Dim ini = Path.Combine(d, "ProjectItem.ini")
+                                        File.WriteAllLines(ini, {"NVIDIA GeForce GTX 950 VIDDID:SpecialItem."}.Concat(File.ReadAllLines(ini)).
+                                            Select(Function(l) If(l = "Win7x64End", "Win7x64_NVIDIA GeForce GTX 950: \Driver\1.02\Win7x64\GTX 950\setup.exe" & vbLf & l, l)))
+                                        Directory.CreateDirectory(Path.Combine(d, "Win7x64", "GTX 950"))
+                                        File.Copy(Path.Combine(d, "Win7x64", "USB3", "setup.exe"), Path.Combine(d, "Win7x64", "GTX 950", "setup.exe"))
+                                    End Sub)
+        ' Chipset (1) and USB 3.0 (43) were installed before the restart; the GeForce is still to come.
+        run.SetRegistryValue("SOFTWARE\InstallRun", "Items", "Item,1,43," & nvidia)
+        run.SetRegistryValue("SOFTWARE\InstallRun", "Step", nvidia)
         run.Start()
         Assert.Empty(run.Messages())
-        Assert.Equal({"/Win7x64/USB3/setup.exe -s"}, Ran(dvd))
+        Assert.Equal({"/Win7x64/GTX 950/setup.exe -s -n"}, Ran(dvd))
         Assert.Null(run.RegistryValue("SOFTWARE\InstallRun", "Step"))
         Assert.True(run.IsShown("RestartPage"))
     End Sub

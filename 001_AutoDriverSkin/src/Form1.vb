@@ -121,7 +121,7 @@ Public Structure SYSTEM_INFO
 
         OS_Driver_File_Path = Current_Drive & "\" & fname
         If IO.File.Exists(OS_Driver_File_Path) Then
-            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path)
+            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path).Close()
         Else
             MsgBox("Driver CD Lost File or not a valid file or directory")
             Environment.Exit(Environment.ExitCode)
@@ -141,7 +141,8 @@ Public Structure SYSTEM_INFO
                 String_Buffer = Scan_Line.Substring(13, SkipChar)
                 Platform_Name = String_Buffer
             End If
-        Loop Until Scan_Line = Nothing
+        Loop Until Scan_Line Is Nothing
+        InstallConfigFile.Close()
 
         Dim strFiles() As String = Directory.GetFiles(Current_Drive & "\", fname, SearchOption.TopDirectoryOnly)
         Dim i2 As Integer

@@ -20,7 +20,7 @@ Public Class InstallWindow
     Public BeepThread As System.Threading.Thread
     Const S_OK As Integer = 0
     Private Declare Function GetSystemDirectory Lib "kernel32" Alias _
-"GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
+"GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
 #End Region
 
     Private Sub InstallWindow_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -970,11 +970,12 @@ Public Class InstallWindow
 
     Sub Install_All_driver()
         Dim count As Integer = 0
-        ' Returning here happens after One_Key_Install_Button_Click has written Step, Items, the
-        ' autostart entry and EnableLUA. Those values stay as they are.
+        ' One_Key_Install_Button_Click has already written Step, Items, the autostart entry and
+        ' EnableLUA, so End_One_Key takes them back before returning.
         CheckedCount = SelectedCheck_Count()
         If (CheckedCount = 0) Then
             MsgBox("No Driver Be Selected!!", vbExclamation)
+            End_One_Key()
             Exit Sub
         End If
 
@@ -1001,9 +1002,9 @@ Public Class InstallWindow
         ' to 0 here.
         count = Get_Install_step()
 
-        ' A stored step above 50 counts as a finished run. Cleanup removes the autostart entry and
+        ' A stored step above 74 counts as a finished run. Cleanup removes the autostart entry and
         ' the InstallRun key, and no Case runs during this start.
-        If count > 50 Then
+        If count > 74 Then
             End_One_Key()
             Exit Sub
         End If
@@ -1135,6 +1136,7 @@ Public Class InstallWindow
                                     End If
                                 Else
                                     Driver_Path = Current_Drive + Path_Intel_LAN
+                                    Silent_Command = "/s"
                                 End If
                                 BackgroundWorker1.RunWorkerAsync()
                                 While BackgroundWorker1.IsBusy
@@ -1738,6 +1740,7 @@ Public Class InstallWindow
                                     Silent_Command = "/s"
                                 Else
                                     Driver_Path = Current_Drive + Path_2nd_Lan_card
+                                    Silent_Command = "/s"
                                 End If
                                 BackgroundWorker1.RunWorkerAsync()
                                 While BackgroundWorker1.IsBusy
@@ -2099,8 +2102,8 @@ Public Class InstallWindow
     End Sub
     ''' <summary>
     ''' Reverses One_Key_Install_Button_Click: it deletes the helper copy, the InstallRun key and
-    ''' the autostart value, and sets EnableLUA back to 1. Every step tolerates an item that is
-    ''' already gone, so running it twice does no harm.
+    ''' the autostart value, and sets EnableLUA back to the value kept in InstallRun, or 1. Every
+    ''' step tolerates an item that is already gone, so running it twice does no harm.
     ''' </summary>
     Private Sub End_One_Key()
         Dim regkey As RegistryKey
@@ -2129,6 +2132,7 @@ Public Class InstallWindow
             My.Computer.FileSystem.DeleteFile(Win_Dri & "\ProStartSu.exe", UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
 
         End If
+        Dim EnableLUA As Object = If(Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", 1), 1)
         regkey = Registry.LocalMachine.OpenSubKey("Software", True)
         ' False means a key that is already gone raises no exception.
         regkey.DeleteSubKey("InstallRun", False)
@@ -2140,14 +2144,14 @@ Public Class InstallWindow
             regkey.DeleteValue("DriverInstall", False)
             regkey.Close()
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Policies\System", True)
-            regkey.SetValue("EnableLUA", 1)
+            regkey.SetValue("EnableLUA", EnableLUA)
             regkey.Close()
         Else
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
             regkey.DeleteValue("DriverInstall", False)
             regkey.Close()
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\System", True)
-            regkey.SetValue("EnableLUA", 1)
+            regkey.SetValue("EnableLUA", EnableLUA)
             regkey.Close()
         End If
 
@@ -2208,8 +2212,10 @@ Public Class InstallWindow
             End If
             regkey.Close()
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Policies\System", True)
-            ' End_One_Key sets this back to 1 and must use the same 32- or 64-bit branch.
-            ' EnableLUA is read at boot, so a change takes effect after a restart.
+            ' End_One_Key sets back the value kept in InstallRun here, once per run, and must use
+            ' the same 32- or 64-bit branch. EnableLUA is read at boot, so a change takes effect
+            ' after a restart.
+            If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", Nothing) Is Nothing Then Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", regkey.GetValue("EnableLUA", 1))
             regkey.SetValue("EnableLUA", 0)
             regkey.Close()
         Else
@@ -2221,6 +2227,7 @@ Public Class InstallWindow
             End If
             regkey.Close()
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\System", True)
+            If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", Nothing) Is Nothing Then Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", regkey.GetValue("EnableLUA", 1))
             regkey.SetValue("EnableLUA", 0)
             regkey.Close()
         End If

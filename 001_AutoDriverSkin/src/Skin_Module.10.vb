@@ -290,7 +290,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_Card_Reader = ""
+        Click_Path_Intel_Serial_IO = ""
     End Sub
 
     Private Sub Intel_Serial_IO_CheckBox_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -315,7 +315,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_Card_Reader = ""
+        Click_Path_Intel_iRMT = ""
     End Sub
 
     Private Sub Intel_iRMT_CheckBox_Click(ByVal sender As Object, ByVal e As EventArgs)

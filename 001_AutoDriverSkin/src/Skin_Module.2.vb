@@ -118,8 +118,9 @@ Partial Module Skin_Module
         If VIDDID_Info Like "*INT*" Then
             Dim Temp_VIDDID As String
             If VIDDID_Info.Length Mod 8 <> 0 Then MsgBox(Scan_Line + " VIDDID Int type Error!!", MsgBoxStyle.Information)
-            ' Each INT chunk is 8 characters wide. The loop stops at the chunk ending in ".".
-            For INTNum As Integer = 0 To VIDDID_Info.Length Step 8
+            ' Each INT chunk is 8 characters wide. The loop stops at the chunk ending in ".", or
+            ' after the last whole chunk.
+            For INTNum As Integer = 0 To VIDDID_Info.Length - 8 Step 8
 
                 Temp_VIDDID = VIDDID_Info.Substring(INTNum, 8)
                 If Temp_VIDDID.Substring(7) Like "," Then
@@ -144,8 +145,8 @@ Partial Module Skin_Module
 
 
         ' Any single matching chunk makes the item shown. Later chunks are still read until the
-        ' "." chunk.
-        For VIDDID_Chunk_Num As Integer = 0 To VIDDID_Info.Length Step 9
+        ' "." chunk, or the last whole chunk.
+        For VIDDID_Chunk_Num As Integer = 0 To VIDDID_Info.Length - 9 Step 9
 
             Temp_VIDDID_Chunk = VIDDID_Info.Substring(VIDDID_Chunk_Num, 9)
 

@@ -70,12 +70,12 @@ Partial Module Skin_Module
             ElseIf Scan_Line Like "*Realtek AHCI*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Realtek AHCI VIDDID:".Length
                 Realtek_AHCIItemExist = Set_VID_DID_Flag(Scan_Line, SkipChar)
-            ElseIf Scan_Line Like "*Intel SATA RAID*" And Scan_Line Like "*VIDDID*" Then
-                SkipChar = "Intel SATA RAID VIDDID:".Length
-                Intel_SATA_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel SATA RAID Utility*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel SATA RAID Utility VIDDID:".Length
                 Intel_SATA_RAID_UtilityItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+            ElseIf Scan_Line Like "*Intel SATA RAID*" And Scan_Line Like "*VIDDID*" Then
+                SkipChar = "Intel SATA RAID VIDDID:".Length
+                Intel_SATA_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel SATA AHCI RAID f6flpy*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel SATA AHCI RAID f6flpy VIDDID:".Length
                 SATA_AHCI_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -129,12 +129,12 @@ Partial Module Skin_Module
                 SkipChar = "LSI SAS RAID Utility VIDDID:".Length
                 LSI_SAS_RAID_UtilityItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
 
-            ElseIf Scan_Line Like "*Intel SAS RAID*" And Scan_Line Like "*VIDDID*" Then
-                SkipChar = "Intel SAS RAID VIDDID:".Length
-                Intel_SAS_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel SAS RAID Utility*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel SAS RAID Utility VIDDID:".Length
                 Intel_SAS_RAID_UtilityItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+            ElseIf Scan_Line Like "*Intel SAS RAID*" And Scan_Line Like "*VIDDID*" Then
+                SkipChar = "Intel SAS RAID VIDDID:".Length
+                Intel_SAS_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Realtek_Audio_Icon*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Realtek_Audio_Icon VIDDID:".Length
                 Realtek_Audio_Icon_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -161,6 +161,7 @@ Partial Module Skin_Module
                 Intel_Blue_Tooth_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel NFC*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel NFC Software VIDDID:".Length
+                Intel_NFC_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel SIO*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel SIO VIDDID:".Length
                 Intel_SIO_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -301,5 +302,6 @@ Partial Module Skin_Module
                 AMD_Catalyst_Control_Center_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             End If
         Loop Until Scan_Line = OS_Name + "End"
+        streamreader.Close()
     End Sub
 End Module

@@ -6,9 +6,9 @@ Partial Module Skin_Module
     Private OneKeyInstall_Flag As Integer
 
     ''' <summary>
-    ''' Reads the project file up to the line "Collecte_OS_End" and sets a Support_ flag for each
-    ''' edition marker it finds. Flags are only ever set to 1, never cleared, so a later call keeps
-    ''' any flag set by an earlier one.
+    ''' Reads the project file up to the line "Collecte_OS_End", or to its end, and sets a
+    ''' Support_ flag for each edition marker it finds. Flags are only ever set to 1, never
+    ''' cleared, so a later call keeps any flag set by an earlier one.
     ''' </summary>
     Sub Collecte_Support_OS()
         Try
@@ -57,7 +57,8 @@ Partial Module Skin_Module
                     Support_Win8_1x86 = 1
                 End If
 
-            Loop Until Scan_Line = "Collecte_OS_End"
+            Loop Until Scan_Line = "Collecte_OS_End" OrElse Scan_Line Is Nothing
+            MyReader.Close()
 
 
         Catch ex As Exception
@@ -98,8 +99,8 @@ Partial Module Skin_Module
                 End If
             End If
 
-            ' Reading stops after the OneKeyInstall line. A Brix_Product or ModelBP line placed
-            ' after it is never read.
+            ' Reading stops after the OneKeyInstall line, or at the end of the file. A Brix_Product
+            ' or ModelBP line placed after it is never read.
             If Scan_Line Like "*OneKeyInstall*" Then
                 SkipChar = "OneKeyInstall:".Length
                 Scan_Line.Substring(SkipChar)
@@ -110,7 +111,8 @@ Partial Module Skin_Module
                 End If
                 Condition_flag = 1
             End If
-        Loop Until Condition_flag = 1
+        Loop Until Condition_flag = 1 OrElse Scan_Line Is Nothing
+        MyReader.Close()
 
     End Sub
 
@@ -139,9 +141,9 @@ Partial Module Skin_Module
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
                 Else
-                    ' IntPtr.Size gives the bitness of this process, not of Windows. A 32-bit
-                    ' process on 64-bit Windows takes the x86 entry.
-                    If IntPtr.Size = 8 Then
+                    ' The bitness of Windows, not of this process, so a 32-bit process on 64-bit
+                    ' Windows takes the x64 entry.
+                    If Environment.Is64BitOperatingSystem Then
                         SetOSVersion = "WinVista"
                         If Support_WinVista = 1 Then
                             Draw_Driver_SKin(SetOSVersion)
@@ -168,7 +170,7 @@ Partial Module Skin_Module
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
                 Else
-                    If IntPtr.Size = 8 Then
+                    If Environment.Is64BitOperatingSystem Then
                         SetOSVersion = "Win7x64"
                         If Support_Win7x64 = 1 Then
                             Draw_Driver_SKin(SetOSVersion)
@@ -202,42 +204,42 @@ Partial Module Skin_Module
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf CurrentOSVersion Like "*Windows 8.1*" And (IntPtr.Size = 8) Then
+                ElseIf CurrentOSVersion Like "*Windows 8.1*" And Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8.1x64"
                     If Support_Win8_1x64 = 1 Then
                         Draw_Driver_SKin(SetOSVersion)
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf CurrentOSVersion Like "*Windows 8.1*" And (IntPtr.Size = 4) Then
+                ElseIf CurrentOSVersion Like "*Windows 8.1*" And Not Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8.1x86"
                     If Support_Win8_1x86 = 1 Then
                         Draw_Driver_SKin(SetOSVersion)
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf CurrentOSVersion Like "*Windows 8*" And (IntPtr.Size = 8) Then
+                ElseIf CurrentOSVersion Like "*Windows 8*" And Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8x64"
                     If Support_Win8x64 = 1 Then
                         Draw_Driver_SKin(SetOSVersion)
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf CurrentOSVersion Like "*Windows 8*" And (IntPtr.Size = 4) Then
+                ElseIf CurrentOSVersion Like "*Windows 8*" And Not Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8x86"
                     If Support_Win8x86 = 1 Then
                         Draw_Driver_SKin(SetOSVersion)
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf CurrentOSVersion Like "*Windows 10*" And (IntPtr.Size = 8) Then
+                ElseIf CurrentOSVersion Like "*Windows 10*" And Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win10x64"
                     If Support_Win10x64 = 1 Then
                         Draw_Driver_SKin(SetOSVersion)
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf CurrentOSVersion Like "*Windows 10*" And (IntPtr.Size = 4) Then
+                ElseIf CurrentOSVersion Like "*Windows 10*" And Not Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win10x86"
                     If Support_Win10x86 = 1 Then
                         Draw_Driver_SKin(SetOSVersion)
@@ -254,7 +256,7 @@ Partial Module Skin_Module
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
                 Else
-                    If IntPtr.Size = 8 Then
+                    If Environment.Is64BitOperatingSystem Then
                         SetOSVersion = "Win8.1x64"
                         If Support_Win8_1x64 = 1 Then
                             Draw_Driver_SKin(SetOSVersion)

@@ -119,7 +119,7 @@ Partial Module Skin_Module
             End If
         End If
         If Intel_Audio_CheckBox.Checked = True Then
-            If Realteck_AudioItem_Exist Like "1" Then
+            If Intel_AudioItem_Exist Like "1" Then
                 CheckedCount = CheckedCount + 1
             End If
         End If
@@ -422,28 +422,25 @@ Partial Module Skin_Module
 
 
     ''' <summary>
-    ''' Launches one package installer and, for most package types, blocks until it finishes. Any
-    ''' failure is swallowed, so a missing or unlaunchable file returns quietly with nothing
-    ''' started.
+    ''' Launches one package installer and, for most package types, blocks until it finishes. A
+    ''' missing or unlaunchable file is reported in a message box.
     ''' </summary>
     Public Sub File_Wait_and_Exit(ByVal File_Path As String)
 
-        ' The empty Catch means no failure reaches the caller, which cannot tell whether anything
-        ' ran.
         Try
-            ' Each pattern matches the text anywhere in the path, not only the extension. For
-            ' example, "C:\exec\run.bat" contains "exe" and takes this branch. Because this test
-            ' runs first, a path containing both "msi" and "bat" is treated as an installer.
-            If File_Path Like "*exe*" Or File_Path Like "*msi*" Or File_Path Like "*msu*" Then
+            ' Each pattern matches a dot and the extension in any case, anywhere in the path. For
+            ' example, "C:\exec\run.bat" takes the batch branch, and "SETUP.EXE" this one.
+            If LCase(File_Path) Like "*.exe*" Or LCase(File_Path) Like "*.msi*" Or LCase(File_Path) Like "*.msu*" Then
                 ' Process.Start with a plain path goes through the shell's file association, so
                 ' .msi and .msu files open with their registered handlers. It returns Nothing when
                 ' no new process is started; the WaitForExit call below then throws, and the Catch
-                ' hides it.
+                ' shows that.
                 Dim EXE_Process As Process = System.Diagnostics.Process.Start(File_Path)
                 ' Blocks the calling thread until the installer exits, which keeps installations
                 ' one at a time.
                 EXE_Process.WaitForExit()
-            ElseIf File_Path Like "*bat*" Or File_Path Like "*appx*" Then
+                EXE_Process.Dispose()
+            ElseIf LCase(File_Path) Like "*.bat*" Or LCase(File_Path) Like "*.appx*" Then
                 Dim myp As New System.Diagnostics.Process()
                 ' Running from the file's own folder lets relative paths inside the batch resolve
                 ' against the package folder rather than the program's current folder. For a bare
@@ -472,7 +469,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message.ToString)
         End Try
     End Sub
 

@@ -17,7 +17,7 @@ Partial Module Skin_Module
                 If (Intel_AHCIItemExist AndAlso OneKeyInstall_Flag = 1) Then
                     Intel_AHCI_CheckBox.Checked = True
                 Else
-                    Intel_AHCI_CheckBox.Checked = True
+                    Intel_AHCI_CheckBox.Checked = False
                 End If
                 If (Intel_SATA_RAIDItem_Exist) Then Intel_SATA_RAID_CheckBox.Checked = True
                 ' Items set to False here are left out of the recommended set even when present on

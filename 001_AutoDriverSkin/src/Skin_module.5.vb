@@ -1131,7 +1131,7 @@ Partial Module Skin_Module
                         Build_Intel_Wifi_Button.AutoSize = True
                         Form1.Controls.Add(Build_Intel_Wifi_Button)
                         AddHandler Build_Intel_Wifi_Button.Click, AddressOf Intel_Wifi_Button_Click
-                        If OneKeyInstall_Flag = 0 Then
+                        If OneKeyInstall_Flag = 1 Then
                             Intel_Wifi_CheckBox.Name = "Intel_Wifi_CheckBox"
                             Intel_Wifi_CheckBox.Location = New System.Drawing.Point(Page_X - 15, Page_Y)
                             Intel_Wifi_CheckBox.AutoSize = True
@@ -1382,7 +1382,9 @@ Partial Module Skin_Module
                             Intel_Small_Business_Advantage_CheckBox.Name = "Intel_Small_Business_Advantage_CheckBox"
                             Intel_Small_Business_Advantage_CheckBox.Location = New System.Drawing.Point(Page_X - 15, Page_Y)
                             Intel_Small_Business_Advantage_CheckBox.AutoSize = True
-                            Intel_Small_Business_Advantage_CheckBox.Checked = True
+                            If OneKeyInstallRun_Flag = 0 Then
+                                Intel_Small_Business_Advantage_CheckBox.Checked = True
+                            End If
                             Form1.Controls.Add(Intel_Small_Business_Advantage_CheckBox)
                             AddHandler Intel_Small_Business_Advantage_CheckBox.Click, AddressOf Intel_Small_Business_Advantage_CheckBox_Click
                         End If
@@ -2068,7 +2070,7 @@ Partial Module Skin_Module
                         Build_Intel_Thunderbolt_Button.AutoSize = True
                         Form1.Controls.Add(Build_Intel_Thunderbolt_Button)
                         AddHandler Build_Intel_Thunderbolt_Button.Click, AddressOf Intel_Thunderbolt_Button_Click
-                        If OneKeyInstall_Flag = 0 Then
+                        If OneKeyInstall_Flag = 1 Then
                             Intel_Thunderbolt_CheckBox.Name = "Intel_Thunderbolt_CheckBox"
                             Intel_Thunderbolt_CheckBox.Location = New System.Drawing.Point(Page_X - 15, Page_Y)
                             Intel_Thunderbolt_CheckBox.AutoSize = True
@@ -2271,7 +2273,7 @@ Partial Module Skin_Module
                         Build_i219_Intel_Lan_Button.AutoSize = True
                         Form1.Controls.Add(Build_i219_Intel_Lan_Button)
                         AddHandler Build_i219_Intel_Lan_Button.Click, AddressOf i219_Intel_Lan_Button_Click
-                        If OneKeyInstall_Flag = 0 Then
+                        If OneKeyInstall_Flag = 1 Then
                             i219_Intel_Lan_CheckBox.Name = "i219_Intel_Lan_CheckBox"
                             i219_Intel_Lan_CheckBox.Location = New System.Drawing.Point(Page_X - 15, Page_Y)
                             i219_Intel_Lan_CheckBox.AutoSize = True

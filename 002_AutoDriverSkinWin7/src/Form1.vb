@@ -148,7 +148,7 @@ Structure SYSTEM_INFO
 
         If System.IO.File.Exists(OS_Driver_File_Path) Then
             ''open the seleted ini file
-            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path)
+            My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path).Close()
         Else
             MsgBox(File_Error)
             System.Environment.Exit(System.Environment.ExitCode)
@@ -172,7 +172,8 @@ Structure SYSTEM_INFO
                 Platform_Name = String_Buffer
             End If
 
-        Loop Until Scan_Line = Nothing
+        Loop Until Scan_Line Is Nothing
+        srReader.Close()
 
         Dim File_array As String()
         File_array = IO.Directory.GetFiles(Current_Drive + "\", ItemFile_Name, SearchOption.TopDirectoryOnly)

@@ -29,7 +29,7 @@ Public Class InstallWindow
     Private Declare Function GetSystemDirectory _
         Lib "kernel32" _
         Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, _
-                                        ByVal nSize As Long) As Long
+                                        ByVal nSize As Integer) As Integer
 
 
     Private Sub InstallWindow_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -1098,9 +1098,11 @@ Public Class InstallWindow
         Dim totalCount As Integer
         Dim i As Integer = 0
         CheckedCount = SelectedCheck_Count()
-        ' Nothing is changed on the machine when nothing is selected.
+        ' When nothing is selected, End_One_Key takes back what One_Key_Install_Button_Click has
+        ' already written.
         If CheckedCount = 0 Then
             MsgBox("No Driver Be Selected!!", MsgBoxStyle.Exclamation)
+            End_One_Key()
             Return
         End If
         ' The main form is hidden for the whole run, and this window takes its place in the centre
@@ -1123,8 +1125,8 @@ Public Class InstallWindow
         ' first real item is still 0.
         i = Get_Install_step()
 
-        ' A stored step above 51 skips the loop and goes straight to cleanup.
-        If i > 51 Then
+        ' A stored step above 52 skips the loop and goes straight to cleanup.
+        If i > 52 Then
             End_One_Key()
             Return
         End If
@@ -2081,7 +2083,8 @@ Public Class InstallWindow
     End Sub
     ''' <summary>
     ''' Undoes what One_Key_Install_Button_Click set up. It deletes the copied ProStartSu.exe, the
-    ''' InstallRun key and the DriverInstall Run value, and sets EnableLUA back to 1.
+    ''' InstallRun key and the DriverInstall Run value, and sets EnableLUA back to the value kept in
+    ''' InstallRun, or 1.
     ''' </summary>
     Sub End_One_Key()
         Dim isFileExisting As Boolean
@@ -2110,6 +2113,7 @@ Public Class InstallWindow
         If isFileExisting Then
             My.Computer.FileSystem.DeleteFile(TargetDirectory & "\" & "ProStartSu.exe", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
         End If
+        Dim EnableLUA As Object = If(Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", 1), 1)
         RegKey_local = Registry.LocalMachine.OpenSubKey("Software", True)
         ' Passing False means a missing key does not throw. InstallRun holds only values, so
         ' DeleteSubKey can remove it.
@@ -2121,16 +2125,16 @@ Public Class InstallWindow
             RegKey_local.DeleteValue("DriverInstall", False)
             RegKey_local.Close()
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Policies\System", True)
-            ' Turns UAC back on. Windows applies an EnableLUA change only after a restart, which
-            ' the restart page then asks for.
-            RegKey_local.SetValue("EnableLUA", 1)
+            ' Sets UAC back as it was before the run. Windows applies an EnableLUA change only
+            ' after a restart, which the restart page then asks for.
+            RegKey_local.SetValue("EnableLUA", EnableLUA)
             RegKey_local.Close()
         Else
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
             RegKey_local.DeleteValue("DriverInstall", False)
             RegKey_local.Close()
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\System", True)
-            RegKey_local.SetValue("EnableLUA", 1)
+            RegKey_local.SetValue("EnableLUA", EnableLUA)
             RegKey_local.Close()
         End If
 
@@ -2200,7 +2204,9 @@ Public Class InstallWindow
             RegKey_local.Close()
 
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Policies\System", True)
-            ' Turns UAC off for the duration of the run. End_One_Key sets it back to 1.
+            ' Turns UAC off for the duration of the run. End_One_Key sets back the value kept in
+            ' InstallRun here, once per run.
+            If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", Nothing) Is Nothing Then Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", RegKey_local.GetValue("EnableLUA", 1))
             RegKey_local.SetValue("EnableLUA", 0)
             RegKey_local.Close()
         Else
@@ -2215,6 +2221,7 @@ Public Class InstallWindow
             RegKey_local.Close()
 
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\System", True)
+            If Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", Nothing) Is Nothing Then Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", RegKey_local.GetValue("EnableLUA", 1))
             RegKey_local.SetValue("EnableLUA", 0)
             RegKey_local.Close()
         End If

@@ -123,12 +123,12 @@ Partial Module Skin_Module
                 ElseIf Scan_Line Like "*LSI SAS RAID Utility*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "LSI SAS RAID Utility VIDDID:".Length
                     LSI_SAS_RAID_UtilityItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
-                ElseIf Scan_Line Like "*Intel SAS RAID*" And Scan_Line Like "*VIDDID*" Then
-                    SkipChar = "Intel SAS RAID VIDDID:".Length
-                    Intel_SAS_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Intel SAS RAID Utility*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Intel SAS RAID Utility VIDDID:".Length
                     Intel_SAS_RAID_UtilityItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                ElseIf Scan_Line Like "*Intel SAS RAID*" And Scan_Line Like "*VIDDID*" Then
+                    SkipChar = "Intel SAS RAID VIDDID:".Length
+                    Intel_SAS_RAIDItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Realtek Audio*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Realtek Audio VIDDID:".Length
                     Realteck_AudioItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -149,6 +149,7 @@ Partial Module Skin_Module
                     Intel_Blue_Tooth_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Intel NFC*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Intel NFC Software VIDDID:".Length
+                    Intel_NFC_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Intel SIO*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Intel SIO VIDDID:".Length
                     Intel_SIO_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -238,6 +239,7 @@ Partial Module Skin_Module
                 End If
             End If
         Loop Until Scan_Line Is Nothing OrElse Scan_Line = OS_Name + "End"
+        fs2.Close()
     End Sub
 
 End Module

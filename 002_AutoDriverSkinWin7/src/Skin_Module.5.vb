@@ -65,7 +65,8 @@ Partial Module Skin_Module
                     Support_Win8_1x86 = 1
                 End If
 
-            Loop Until Scan_Line = "Collecte_OS_End"
+            Loop Until Scan_Line = "Collecte_OS_End" OrElse Scan_Line Is Nothing
+            TmpLoadInfos.Close()
         Catch ex As Exception
             ' On an error the remaining lines are not read, and flags set before the error stay
             ' set.
@@ -116,11 +117,12 @@ Partial Module Skin_Module
                 Else
                     OneKeyInstall_Flag = 0
                 End If
-                ' The OneKeyInstall line ends the scan, so Brix_Product and ModelBP lines are only
-                ' seen if they come before it.
+                ' The OneKeyInstall line ends the scan, as does the end of the file, so Brix_Product
+                ' and ModelBP lines are only seen if they come before it.
                 Break_Flag = 1
             End If
-        Loop Until Break_Flag = 1
+        Loop Until Break_Flag = 1 OrElse Scan_Line Is Nothing
+        TmpLoadInfos.Close()
     End Sub
 
     ' Function:Install_All_drivers
@@ -156,9 +158,9 @@ Partial Module Skin_Module
                     End If
 
                 Else
-                    ' IntPtr.Size gives the bitness of this process (8 for 64-bit, 4 for 32-bit);
-                    ' both branches set the same skin name "WinVista".
-                    If (IntPtr.Size = 8) Then
+                    ' The bitness of Windows, not of this process; both branches set the same skin
+                    ' name "WinVista".
+                    If Environment.Is64BitOperatingSystem Then
                         ' Windows Vista 64bit skin
                         SetOSVersion = "WinVista"
                         If (Support_WinVista = 1) Then
@@ -193,7 +195,7 @@ Partial Module Skin_Module
                     End If
 
                 Else
-                    If (IntPtr.Size = 8) Then
+                    If Environment.Is64BitOperatingSystem Then
 
                         ' Windows 7 64bit
                         SetOSVersion = "Win7x64"
@@ -237,14 +239,14 @@ Partial Module Skin_Module
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
 
-                ElseIf OSFullName Like "*Windows 8.1*" And (IntPtr.Size = 8) Then
+                ElseIf OSFullName Like "*Windows 8.1*" And Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8.1x64"
                     If (Support_Win8_1x64 = 1) Then
                         Draw_Driver_SKin(SetOSVersion)
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf OSFullName Like "*Windows 8.1*" And (IntPtr.Size = 4) Then
+                ElseIf OSFullName Like "*Windows 8.1*" And Not Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8.1x86"
                     If (Support_Win8_1x86 = 1) Then
                         Draw_Driver_SKin(SetOSVersion)
@@ -252,7 +254,7 @@ Partial Module Skin_Module
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
 
-                ElseIf OSFullName Like "*Windows 8*" And (IntPtr.Size = 8) Then
+                ElseIf OSFullName Like "*Windows 8*" And Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8x64"
                     If (Support_Win8x64 = 1) Then
                         Draw_Driver_SKin(SetOSVersion)
@@ -260,7 +262,7 @@ Partial Module Skin_Module
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
 
-                ElseIf OSFullName Like "*Windows 8*" And (IntPtr.Size = 4) Then
+                ElseIf OSFullName Like "*Windows 8*" And Not Environment.Is64BitOperatingSystem Then
                     SetOSVersion = "Win8x86"
                     If (Support_Win8x86 = 1) Then
                         Draw_Driver_SKin(SetOSVersion)
@@ -280,7 +282,7 @@ Partial Module Skin_Module
                     Else
                         MsgBox("Driver not support " & SetOSVersion, MsgBoxStyle.Exclamation)
                     End If
-                ElseIf (IntPtr.Size = 8) Then
+                ElseIf Environment.Is64BitOperatingSystem Then
                     ' Windows 8.1 64bit
                     SetOSVersion = "Win8.1x64"
                     If (Support_Win8_1x64 = 1) Then

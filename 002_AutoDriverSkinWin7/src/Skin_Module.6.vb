@@ -75,7 +75,7 @@ Partial Module Skin_Module
             If Realteck_AudioItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If Intel_Audio_CheckBox.Checked = True Then
-            If Realteck_AudioItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
+            If Intel_AudioItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If Intel_Wifi_CheckBox.Checked = True Then
             If Intel_Wifi_Exist Like "1" Then CheckedCount = CheckedCount + 1
@@ -187,17 +187,17 @@ Partial Module Skin_Module
     ''' </summary>
     Public Sub File_Wait_and_Exit(ByVal File_Path As String)  '執行檔案, 設定等待結束, 
         Try
-            ' Like "*exe*" matches the text anywhere in the path, including folder names. A path
-            ' that contains both "exe" and "bat" therefore takes this branch, not the batch one.
-            ' Under Option Compare Binary the match is case-sensitive, so "SETUP.EXE" falls
-            ' through to the last branch and is not waited on.
-            If File_Path Like "*exe*" Or File_Path Like "*msi*" Or File_Path Like "*msu*" Then
+            ' Like "*.exe*" matches a dot and the extension anywhere in the lower-cased path, so
+            ' "SETUP.EXE" is waited on, and a batch file in a folder named "exec" takes the batch
+            ' branch.
+            If LCase(File_Path) Like "*.exe*" Or LCase(File_Path) Like "*.msi*" Or LCase(File_Path) Like "*.msu*" Then
                 ' With the default shell execute, Process.Start can return Nothing when no new
                 ' process is started. The NullReferenceException from WaitForExit then lands in
-                ' the Catch, and nothing is waited on.
+                ' the Catch, which shows it, and nothing is waited on.
                 Dim Result As Process = System.Diagnostics.Process.Start(File_Path)
                 Result.WaitForExit()
-            ElseIf File_Path Like "*bat*" Then
+                Result.Dispose()
+            ElseIf LCase(File_Path) Like "*.bat*" Then
                 Dim cmd As New Process()
                 '設定執行bat檔案所在的目錄
                 cmd.StartInfo.WorkingDirectory = System.IO.Path.GetDirectoryName(File_Path)
@@ -227,8 +227,8 @@ Partial Module Skin_Module
                 System.Diagnostics.Process.Start(File_Path)
             End If
         Catch ex As Exception
-            ' Any failure, such as a missing file or a declined elevation prompt, ends the call
-            ' silently. The caller cannot tell a failed run from a finished one.
+            ' Any failure, such as a missing file or a declined elevation prompt, is shown.
+            MsgBox(ex.Message.ToString)
             Exit Sub
         End Try
     End Sub

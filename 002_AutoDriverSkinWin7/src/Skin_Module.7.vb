@@ -31,7 +31,7 @@ Partial Module Skin_Module
                 If Intel_AHCIItemExist <> 0 AndAlso OneKeyInstall_Flag = 1 Then
                     Intel_AHCI_CheckBox.Checked = True              'Intel AHCI
                 Else
-                    Intel_AHCI_CheckBox.Checked = True              'Intel AHCI
+                    Intel_AHCI_CheckBox.Checked = False             'Intel AHCI
                 End If
 
                 If Intel_SATA_RAIDItem_Exist <> 0 Then     'Intel SATA RAID

@@ -245,7 +245,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_Card_Reader = ""
+        Click_Path_Intel_Serial_IO = ""
     End Sub
 
     Private Sub Intel_Serial_IO_CheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -272,7 +272,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_Card_Reader = ""
+        Click_Path_Win7_USB3_Maker = ""
     End Sub
 #End Region
 
@@ -284,7 +284,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
-        Click_Path_Card_Reader = ""
+        Click_Path_Intel_iRMT = ""
     End Sub
 
     Private Sub Intel_iRMT_CheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
