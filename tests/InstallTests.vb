@@ -70,17 +70,16 @@ Public Class InstallTests
         Dim run = ProgramRun.Create(Sub(d)
                                         dvd = d
                                         Dim ini = Path.Combine(d, "ProjectItem.ini")
-                                        File.WriteAllLines(ini, {"NVIDIA GeForce GTX 950 VIDDID:SpecialItem."}.Concat(File.ReadAllLines(ini)).
-                                            Select(Function(l) If(l = "Win7x64End", "Win7x64_NVIDIA GeForce GTX 950: \Driver\1.02\Win7x64\GTX 950\setup.exe" & vbLf & l, l)))
-                                        Directory.CreateDirectory(Path.Combine(d, "Win7x64", "GTX 950"))
-                                        File.Copy(Path.Combine(d, "Win7x64", "USB3", "setup.exe"), Path.Combine(d, "Win7x64", "GTX 950", "setup.exe"))
+                                        File.WriteAllLines(ini, ProjectFileTests.WithEntry(File.ReadAllLines(ini), "NVIDIA GeForce GTX 950"))
+                                        Directory.CreateDirectory(Path.Combine(d, "Win7x64", "NVIDIA GeForce GTX 950"))
+                                        File.Copy(Path.Combine(d, "Win7x64", "USB3", "setup.exe"), Path.Combine(d, "Win7x64", "NVIDIA GeForce GTX 950", "setup.exe"))
                                     End Sub)
         ' Chipset (1) and USB 3.0 (43) were installed before the restart; the GeForce is still to come.
         run.SetRegistryValue("SOFTWARE\InstallRun", "Items", "Item,1,43," & nvidia)
         run.SetRegistryValue("SOFTWARE\InstallRun", "Step", nvidia)
         run.Start()
         Assert.Empty(run.Messages())
-        Assert.Equal({"/Win7x64/GTX 950/setup.exe -s -n"}, Ran(dvd))
+        Assert.Equal({"/Win7x64/NVIDIA GeForce GTX 950/setup.exe -s -n"}, Ran(dvd))
         Assert.Null(run.RegistryValue("SOFTWARE\InstallRun", "Step"))
         Assert.True(run.IsShown("RestartPage"))
     End Sub

@@ -12,7 +12,7 @@ Public Class ProjectFileTests
     End Function
 
     ''' <summary>The lines of an entry that every machine has, put at the end of the Win7x64 section.</summary>
-    Private Shared Function WithEntry(lines As String(), name As String) As IEnumerable(Of String)
+    Friend Shared Function WithEntry(lines As String(), name As String) As IEnumerable(Of String)
         Return {name & " VIDDID:SpecialItem."}.Concat(lines.TakeWhile(Function(l) l <> "Win7x64End")).
             Concat({"Win7x64_" & name & ": \Driver\1.02\Win7x64\" & name & "\setup.exe"}).Concat(lines.SkipWhile(Function(l) l <> "Win7x64End"))
     End Function
