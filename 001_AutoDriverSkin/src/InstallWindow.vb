@@ -102,7 +102,6 @@ Public Class InstallWindow
 
     ''''overload Execute_Silent_Command as the param of export_Command Install_Check_Log ''''
     Public Sub Execute_Silent_Command_Change_Export(ByVal Driver_Path As String, ByVal Silent_Command As String, ByVal export_Command As String, ByVal Installed_Check As String, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Dim count As Integer = 0
         debug_log(Driver_Path)
         ' CancellationPending is checked only once, before the first wait. A cancel requested
         ' during the waits or the install is not seen by this method.
@@ -119,24 +118,24 @@ Public Class InstallWindow
             Else
                 Thread.Sleep(60000)
             End If
-            Dim sppProcessStartInfo As New Process()
+            Dim installProcess As New Process()
             ' GetPathRoot gives only the drive root, e.g. "D:\" for "D:\Drivers\LAN\setup.exe".
             ' The installer therefore starts with the root as its current directory, not its own
             ' folder.
-            sppProcessStartInfo.StartInfo.WorkingDirectory = Path.GetPathRoot(Driver_Path)
-            sppProcessStartInfo.StartInfo.UseShellExecute = False
-            sppProcessStartInfo.StartInfo.CreateNoWindow = True
-            sppProcessStartInfo.StartInfo.FileName = "cmd.exe" ''header
+            installProcess.StartInfo.WorkingDirectory = Path.GetPathRoot(Driver_Path)
+            installProcess.StartInfo.UseShellExecute = False
+            installProcess.StartInfo.CreateNoWindow = True
+            installProcess.StartInfo.FileName = "cmd.exe" ''header
             ' Worked example: with Driver_Path D:\Realtek\setup.exe, Silent_Command -s,
             ' export_Command /f2 and Installed_Check C:\Temp\R_LAN.log, the arguments become /c
             ' ""D:\Realtek\setup.exe" -s /f2"C:\Temp\R_LAN.log"". When the text after /c starts
             ' with a quote, cmd.exe strips the outermost pair, which leaves the quoted installer
             ' path and the quoted log path intact.
-            sppProcessStartInfo.StartInfo.Arguments = "/c """"" + Driver_Path + """ " + Silent_Command + " " + export_Command + """" + Installed_Check + """" + """" '''mid
-            debug_log(sppProcessStartInfo.StartInfo.Arguments)
-            sppProcessStartInfo.Start()
-            sppProcessStartInfo.WaitForExit()
-            debug_log(sppProcessStartInfo.StartInfo.Arguments + "  End")
+            installProcess.StartInfo.Arguments = "/c """"" + Driver_Path + """ " + Silent_Command + " " + export_Command + """" + Installed_Check + """" + """" '''mid
+            debug_log(installProcess.StartInfo.Arguments)
+            installProcess.Start()
+            installProcess.WaitForExit()
+            debug_log(installProcess.StartInfo.Arguments + "  End")
             ' cmd.exe returns at once when it starts a GUI program, so WaitForExit alone can
             ' finish while the installer is still running. This loop then polls WMI once a second
             ' for any process with the installer's file name. It matches any process of that name,
@@ -145,7 +144,7 @@ Public Class InstallWindow
                 Thread.Sleep(1000)
             End While
 
-            debug_log(sppProcessStartInfo.StartInfo.Arguments + " ----------------------------------End ")
+            debug_log(installProcess.StartInfo.Arguments + " ----------------------------------End ")
 
 
             ' This pattern matches any path containing "Bluetooth", not only Intel ones. A Realtek
@@ -158,8 +157,8 @@ Public Class InstallWindow
 
             ' Close and Dispose release this Process object only. They do not stop the installer
             ' or cmd.exe.
-            sppProcessStartInfo.Close()                 '''' close  shell
-            sppProcessStartInfo.Dispose()               '''' release  shell 
+            installProcess.Close()                 '''' close  shell
+            installProcess.Dispose()               '''' release  shell 
         End If
     End Sub
 
@@ -174,7 +173,6 @@ Public Class InstallWindow
     End Sub
 
     Sub Execute_Silent_Command(ByVal Driver_Path As String, ByVal Silent_Command As String, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Dim count As Integer = 0
         debug_log(Driver_Path)
         If worker.CancellationPending = True Then
             e.Cancel = True
@@ -186,23 +184,23 @@ Public Class InstallWindow
             Else
                 Thread.Sleep(60000)
             End If
-            Dim sppProcessStartInfo As New Process()
-            sppProcessStartInfo.StartInfo.WorkingDirectory = Path.GetPathRoot(Driver_Path)
-            sppProcessStartInfo.StartInfo.UseShellExecute = False
-            sppProcessStartInfo.StartInfo.CreateNoWindow = True
-            sppProcessStartInfo.StartInfo.FileName = "cmd.exe" ''header
+            Dim installProcess As New Process()
+            installProcess.StartInfo.WorkingDirectory = Path.GetPathRoot(Driver_Path)
+            installProcess.StartInfo.UseShellExecute = False
+            installProcess.StartInfo.CreateNoWindow = True
+            installProcess.StartInfo.FileName = "cmd.exe" ''header
             ' Worked example: Driver_Path D:\Intel\Chipset\setup.exe with Silent_Command -s gives
             ' /c "D:\Intel\Chipset\setup.exe" -s. The quotes keep a path with spaces as one token.
-            sppProcessStartInfo.StartInfo.Arguments = "/c """ + Driver_Path + """ " + Silent_Command '''mid
-            debug_log(sppProcessStartInfo.StartInfo.Arguments)
-            sppProcessStartInfo.Start()
-            sppProcessStartInfo.WaitForExit()
-            debug_log(sppProcessStartInfo.StartInfo.Arguments + "  End")
+            installProcess.StartInfo.Arguments = "/c """ + Driver_Path + """ " + Silent_Command '''mid
+            debug_log(installProcess.StartInfo.Arguments)
+            installProcess.Start()
+            installProcess.WaitForExit()
+            debug_log(installProcess.StartInfo.Arguments + "  End")
             While isRunningExe(Driver_Path)
                 Thread.Sleep(1000)
             End While
 
-            debug_log(sppProcessStartInfo.StartInfo.Arguments + " ----------------------------------End ")
+            debug_log(installProcess.StartInfo.Arguments + " ----------------------------------End ")
 
 
             If (Driver_Path Like "*Intel Wifi*") Or (Driver_Path Like "*Intel Bluetooth*") Or (Driver_Path Like "*Intel Chipset*") Then
@@ -211,8 +209,8 @@ Public Class InstallWindow
                 Thread.Sleep(60000)
             End If
 
-            sppProcessStartInfo.Close()                 '''' close  shell
-            sppProcessStartInfo.Dispose()               '''' release  shell 
+            installProcess.Close()                 '''' close  shell
+            installProcess.Dispose()               '''' release  shell 
         End If
     End Sub
 
@@ -236,7 +234,6 @@ Public Class InstallWindow
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Sub Execute_Silent_SMICommand(ByVal Driver_Path As String, ByVal Silent_Command As String, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Dim count As Integer = 0
         debug_log(Driver_Path)
         If worker.CancellationPending = True Then
             e.Cancel = True
@@ -244,32 +241,32 @@ Public Class InstallWindow
             ' This path waits only 10 s before starting, but still waits 60 s after the process
             ' ends.
             Thread.Sleep(10000)
-            Dim sppProcessStartInfo As New Process()
+            Dim installProcess As New Process()
             ' A bare name such as msiexec.exe has no root, so GetPathRoot yields no directory and
             ' the process starts in the current directory.
-            sppProcessStartInfo.StartInfo.WorkingDirectory = Path.GetPathRoot(Driver_Path)
-            sppProcessStartInfo.StartInfo.UseShellExecute = False
-            sppProcessStartInfo.StartInfo.CreateNoWindow = True
+            installProcess.StartInfo.WorkingDirectory = Path.GetPathRoot(Driver_Path)
+            installProcess.StartInfo.UseShellExecute = False
+            installProcess.StartInfo.CreateNoWindow = True
             ' The file runs directly, without cmd.exe, and Silent_Command is passed as its whole
             ' argument string. A bare name such as msiexec.exe is found through the system's
             ' search rules.
-            sppProcessStartInfo.StartInfo.FileName = Driver_Path '''' driver path
-            sppProcessStartInfo.StartInfo.Arguments = Silent_Command ''''silent command
-            debug_log(sppProcessStartInfo.StartInfo.Arguments)
-            sppProcessStartInfo.Start()
-            sppProcessStartInfo.WaitForExit()
-            debug_log(sppProcessStartInfo.StartInfo.Arguments + "  End")
+            installProcess.StartInfo.FileName = Driver_Path '''' driver path
+            installProcess.StartInfo.Arguments = Silent_Command ''''silent command
+            debug_log(installProcess.StartInfo.Arguments)
+            installProcess.Start()
+            installProcess.WaitForExit()
+            debug_log(installProcess.StartInfo.Arguments + "  End")
             ' When Driver_Path is msiexec.exe, this waits while any process named msiexec.exe
             ' exists.
             While isRunningExe(Driver_Path)
                 Thread.Sleep(1000)
             End While
 
-            debug_log(sppProcessStartInfo.StartInfo.Arguments + " ----------------------------------End ")
+            debug_log(installProcess.StartInfo.Arguments + " ----------------------------------End ")
             Thread.Sleep(60000)
 
-            sppProcessStartInfo.Close()                 '''' close  shell
-            sppProcessStartInfo.Dispose()               '''' release  shell 
+            installProcess.Close()                 '''' close  shell
+            installProcess.Dispose()               '''' release  shell 
         End If
     End Sub
 
@@ -358,7 +355,7 @@ Public Class InstallWindow
                         key_str += ",6"
                     End If
                 Case 7
-                    If Intel_AHCIItemExist Like "1" AndAlso Intel_AHCI_CheckBox.Checked = True Then
+                    If Intel_AHCIItem_Exist Like "1" AndAlso Intel_AHCI_CheckBox.Checked = True Then
                         key_str += ",7"
                     End If
                 Case 8
@@ -410,7 +407,7 @@ Public Class InstallWindow
                         key_str += ",20"
                     End If
                 Case 21
-                    If Realteck_AudioItem_Exist Like "1" AndAlso Realtek_Audio_CheckBox.Checked = True Then
+                    If Realtek_AudioItem_Exist Like "1" AndAlso Realtek_Audio_CheckBox.Checked = True Then
                         key_str += ",21"
                     End If
                 Case 22
@@ -701,7 +698,7 @@ Public Class InstallWindow
                         Realtek_LAN_CheckBox.Checked = True
                     End If
                 Case "7"
-                    If Intel_AHCIItemExist Like "1" Then
+                    If Intel_AHCIItem_Exist Like "1" Then
                         Intel_AHCI_CheckBox.Checked = True
                     End If
                 Case "8"
@@ -751,7 +748,7 @@ Public Class InstallWindow
                         LSI_SAS_RAID_Utility_CheckBox.Checked = True
                     End If
                 Case "21"
-                    If Realteck_AudioItem_Exist Like "1" Then
+                    If Realtek_AudioItem_Exist Like "1" Then
                         Realtek_Audio_CheckBox.Checked = True
                     End If
                 Case "22"
@@ -1172,7 +1169,7 @@ Public Class InstallWindow
                         End If
 
                     Case 7
-                        If Intel_AHCIItemExist Like "1" Then
+                        If Intel_AHCIItem_Exist Like "1" Then
                             If Intel_AHCI_CheckBox.Checked = True Then
                                 Label2.Text = "Intel AHCI Start Install Please Wait..."
                                 Driver_Path = Current_Drive + Path_Intel_AHCI
@@ -1298,7 +1295,7 @@ Public Class InstallWindow
                             End If
                         End If
                     Case 21
-                        If Realteck_AudioItem_Exist Like "1" Then
+                        If Realtek_AudioItem_Exist Like "1" Then
                             If Realtek_Audio_CheckBox.Checked = True Then
                                 Label2.Text = "Realtek Audio Start Install Please Wait..."
                                 Driver_Path = Current_Drive + Path_Realtek_Audio
@@ -2109,27 +2106,27 @@ Public Class InstallWindow
         Dim regkey As RegistryKey
         Dim file_status As Boolean
         'Delete copy of pro run file
-        Dim Win_Dri As String = Space(255)
+        Dim System_Dir As String = Space(255)
         ' The API fills the 255-character buffer with the path followed by a null character.
         ' Everything from the first null on is dropped, e.g. "C:\Windows\system32" plus a null
         ' keeps 19 characters.
-        GetSystemDirectory(Win_Dri, 255)
-        Win_Dri = Strings.Left(Win_Dri, InStr(1, Win_Dri, vbNullChar) - 1)
+        GetSystemDirectory(System_Dir, 255)
+        System_Dir = Strings.Left(System_Dir, InStr(1, System_Dir, vbNullChar) - 1)
         ' Lowercasing first lets the Replace below match "System32" in any case. Example:
         ' "C:\Windows\System32" becomes "c:\windows\SysWOW64".
-        Win_Dri = LCase(Win_Dri)
-        Dim tmp_win_dri As String = Win_Dri.Replace("system32", "SysWOW64")
+        System_Dir = LCase(System_Dir)
+        Dim WinDir64 As String = System_Dir.Replace("system32", "SysWOW64")
 
         ' SysWOW64 exists only on 64-bit Windows. The choice matches the one in
         ' One_Key_Install_Button_Click, so the file deleted is the one that was copied.
-        If My.Computer.FileSystem.DirectoryExists(tmp_win_dri) Then
-            Win_Dri = tmp_win_dri
+        If My.Computer.FileSystem.DirectoryExists(WinDir64) Then
+            System_Dir = WinDir64
         Else
-            Win_Dri = Win_Dri
+            System_Dir = System_Dir
         End If
-        file_status = My.Computer.FileSystem.FileExists(Win_Dri + "\ProStartSu.exe")
+        file_status = My.Computer.FileSystem.FileExists(System_Dir + "\ProStartSu.exe")
         If file_status = True Then
-            My.Computer.FileSystem.DeleteFile(Win_Dri & "\ProStartSu.exe", UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(System_Dir & "\ProStartSu.exe", UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
 
         End If
         Dim EnableLUA As Object = If(Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\InstallRun", "EnableLUA", 1), 1)
@@ -2165,18 +2162,18 @@ Public Class InstallWindow
     Public Sub One_Key_Install_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim regkey As RegistryKey
         ''get windows path''''
-        Dim Win_Dri As String = Space(255)
+        Dim System_Dir As String = Space(255)
         ' Same directory choice as End_One_Key, which deletes the copy from there.
-        GetSystemDirectory(Win_Dri, 255)
-        Win_Dri = Strings.Left(Win_Dri, InStr(1, Win_Dri, vbNullChar) - 1)
-        Win_Dri = LCase(Win_Dri)
-        Dim tmp_win_dri As String = Win_Dri.Replace("system32", "SysWOW64")
+        GetSystemDirectory(System_Dir, 255)
+        System_Dir = Strings.Left(System_Dir, InStr(1, System_Dir, vbNullChar) - 1)
+        System_Dir = LCase(System_Dir)
+        Dim WinDir64 As String = System_Dir.Replace("system32", "SysWOW64")
         Dim Windir As String
 
-        If My.Computer.FileSystem.DirectoryExists(tmp_win_dri) Then
-            Windir = tmp_win_dri
+        If My.Computer.FileSystem.DirectoryExists(WinDir64) Then
+            Windir = WinDir64
         Else
-            Windir = Win_Dri
+            Windir = System_Dir
         End If
 
 
@@ -2202,7 +2199,7 @@ Public Class InstallWindow
         ' the one it deletes.
         If Form1.IsPlatformX64() = True Then
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", True) ''create new registry
-            If Win_Dri IsNot Nothing Then
+            If System_Dir IsNot Nothing Then
                 ' Worked example of the stored value: "c:\windows\SysWOW64\ProStartSu.exe" "<full
                 ' path of this program>". The quotes keep paths with spaces as single arguments.
                 ' Windows runs HKLM ...\Run values at logon.
@@ -2220,7 +2217,7 @@ Public Class InstallWindow
             regkey.Close()
         Else
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True) ''create new registry
-            If Win_Dri IsNot Nothing Then
+            If System_Dir IsNot Nothing Then
                 regkey.SetValue("DriverInstall", """" + Windir + "\ProStartSu.exe" + """" + " " + """" + Reflection.Assembly.GetExecutingAssembly.Location + """") ''write registry
             Else
                 regkey.SetValue("DriverInstall", Reflection.Assembly.GetExecutingAssembly.Location)

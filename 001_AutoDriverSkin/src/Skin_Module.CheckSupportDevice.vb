@@ -66,10 +66,10 @@ Partial Module Skin_Module
                 Realtek_LANItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel AHCI*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel AHCI VIDDID:".Length
-                Intel_AHCIItemExist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                Intel_AHCIItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Realtek AHCI*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Realtek AHCI VIDDID:".Length
-                Realtek_AHCIItemExist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                Realtek_AHCIItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel SATA RAID Utility*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel SATA RAID Utility VIDDID:".Length
                 Intel_SATA_RAID_UtilityItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -143,7 +143,7 @@ Partial Module Skin_Module
                 Realtek_Audio_Console_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Realtek Audio*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Realtek Audio VIDDID:".Length
-                Realteck_AudioItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                Realtek_AudioItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             ElseIf Scan_Line Like "*Intel Audio*" And Scan_Line Like "*VIDDID*" Then
                 SkipChar = "Intel Audio VIDDID:".Length
                 Intel_AudioItem_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)

@@ -291,7 +291,7 @@ Partial Module Skin_Module
                     End If
                 End If
                 ' Its check box was enabled or disabled by Brix_Flag at the top of this method.
-                If Intel_AHCIItemExist Like "1" Then
+                If Intel_AHCIItem_Exist Like "1" Then
                     If Scan_Line Like OS_Name & "_Intel AHCI*" Then
                         Driver_Count = Driver_Count + 1
                         ' With the 5- and 4-character example, the 21-character key text puts the
@@ -330,7 +330,7 @@ Partial Module Skin_Module
                 End If
                 ' The key needs the vendor word right after the underscore, so it does not overlap
                 ' the AHCI entry above.
-                If Realtek_AHCIItemExist Like "1" Then
+                If Realtek_AHCIItem_Exist Like "1" Then
                     If Scan_Line Like OS_Name & "_Realtek AHCI*" Then
                         Driver_Count = Driver_Count + 1
                         ' With the 5- and 4-character example, the 23-character key text puts the
@@ -592,7 +592,7 @@ Partial Module Skin_Module
                 ' Shown only when the audio flag is "0". The non-SPS ME branch used when Brix_Flag
                 ' is not 1 needs that flag to be "1". Outside Brix_Flag 1, the audio flag
                 ' therefore decides which of the two ME entries can appear.
-                If Intel_ME_SPS_driverItem_Exist Like "1" AndAlso Realteck_AudioItem_Exist Like "0" Then
+                If Intel_ME_SPS_driverItem_Exist Like "1" AndAlso Realtek_AudioItem_Exist Like "0" Then
                     ' "*SPS*" is tested against the whole line. Any line starting with the ME key
                     ' that contains "SPS" anywhere qualifies, even one whose key text is not as
                     ' long as the key used for the offset.
@@ -714,7 +714,7 @@ Partial Module Skin_Module
                     End If
                 Else
                     ' Same drawing as the Brix_Flag 1 branch, but the audio flag must also be "1".
-                    If Intel_ME_driverItem_Exist Like "1" AndAlso Realteck_AudioItem_Exist Like "1" Then
+                    If Intel_ME_driverItem_Exist Like "1" AndAlso Realtek_AudioItem_Exist Like "1" Then
                         ' Same non-SPS test as the branch above, with the same precedence.
                         If Scan_Line Like OS_Name & "_Intel ME*" And Scan_Line Like "*SPS*" = False Then
                             ' Counted before the CPU test, as in the branch above.
@@ -1033,7 +1033,7 @@ Partial Module Skin_Module
                 End If
                 ' The colon requires the key to end right there. Keys that start with the same
                 ' words but go on are left to their own entries.
-                If Realteck_AudioItem_Exist Like "1" Then
+                If Realtek_AudioItem_Exist Like "1" Then
                     If Scan_Line Like OS_Name & "_Realtek Audio:*" Then
                         Driver_Count = Driver_Count + 1
                         ' With the 5- and 4-character example, the 24-character key text puts the

@@ -10,7 +10,7 @@ Partial Module Skin_Module
 
     Dim Get_ModelName As String
     Dim VIDDID_Info As String
-    Dim VenderID As String
+    Dim VendorID As String
     Dim DeviceID As String
     Public Get_CPUInfo As String
 
@@ -73,10 +73,10 @@ Partial Module Skin_Module
     Function GetIntString(Temp_VIDDID As String)
         Dim Check_Device As String = 0
         Temp_VIDDID = Temp_VIDDID.Substring(0, 7)
-        VenderID = Temp_VIDDID.Substring(0, 3)
+        VendorID = Temp_VIDDID.Substring(0, 3)
         DeviceID = Temp_VIDDID.Substring(3)
         For Each strItem As String In DeviceList
-            If (strItem Like "*" & VenderID & "*") And (strItem Like "*" & DeviceID & "*") Then
+            If (strItem Like "*" & VendorID & "*") And (strItem Like "*" & DeviceID & "*") Then
                 Check_Device = 1
             End If
         Next
@@ -92,10 +92,10 @@ Partial Module Skin_Module
     Function GetVIDDIDString(Temp_VIDDID As String)
         Dim Check_Device As String = 0
         Temp_VIDDID = Temp_VIDDID.Substring(0, 8)
-        VenderID = Temp_VIDDID.Substring(0, 4)
+        VendorID = Temp_VIDDID.Substring(0, 4)
         DeviceID = Temp_VIDDID.Substring(4)
         For Each strItem As String In DeviceList
-            If (strItem Like "*" & VenderID & "*") And (strItem Like "*" & DeviceID & "*") Then
+            If (strItem Like "*" & VendorID & "*") And (strItem Like "*" & DeviceID & "*") Then
                 Check_Device = 1
             End If
         Next

@@ -14,7 +14,7 @@ Partial Module Skin_Module
                 If (Intel_ChipsetItem_Exist) Then Intel_Chipset_CheckBox.Checked = True
                 If (Intel_LANItem_Exist) Then Intel_LAN_CheckBox.Checked = True
                 If (Realtek_LANItem_Exist) Then Realtek_LAN_CheckBox.Checked = True
-                If (Intel_AHCIItemExist AndAlso OneKeyInstall_Flag = 1) Then
+                If (Intel_AHCIItem_Exist AndAlso OneKeyInstall_Flag = 1) Then
                     Intel_AHCI_CheckBox.Checked = True
                 Else
                     Intel_AHCI_CheckBox.Checked = False
@@ -41,7 +41,7 @@ Partial Module Skin_Module
                 If (LSI_SAS_RAIDItem_3008_Exist) Then LSI_SAS_RAID_3008_CheckBox.Checked = False
                 If (LSI_SAS_RAIDItem_2308_Exist) Then LSI_SAS_RAID_2308_CheckBox.Checked = False
                 If (LSI_SAS_RAID_UtilityItem_Exist) Then LSI_SAS_RAID_Utility_CheckBox.Checked = False
-                If (Realteck_AudioItem_Exist) Then Realtek_Audio_CheckBox.Checked = True
+                If (Realtek_AudioItem_Exist) Then Realtek_Audio_CheckBox.Checked = True
                 If (Intel_AudioItem_Exist) Then Intel_Audio_CheckBox.Checked = True
                 If (Realtek_Wifi_Exist) Then Realtek_Wifi_CheckBox.Checked = True
                 If (Realtek_Blue_Tooth_Exist) Then Realtek_Blue_Tooth_CheckBox.Checked = True

@@ -29,7 +29,7 @@ Partial Module Skin_Module
             End If
         End If
         If Intel_AHCI_CheckBox.Checked = True Then
-            If Intel_AHCIItemExist Like "1" Then
+            If Intel_AHCIItem_Exist Like "1" Then
                 CheckedCount = CheckedCount + 1
             End If
         End If
@@ -114,7 +114,7 @@ Partial Module Skin_Module
             End If
         End If
         If Realtek_Audio_CheckBox.Checked = True Then
-            If Realteck_AudioItem_Exist Like "1" Then
+            If Realtek_AudioItem_Exist Like "1" Then
                 CheckedCount = CheckedCount + 1
             End If
         End If

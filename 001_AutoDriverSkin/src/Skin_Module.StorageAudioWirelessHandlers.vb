@@ -386,8 +386,6 @@ Partial Module Skin_Module
     ''' </summary>
     Private Sub Realtek_Blue_Tooth_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            ' VB identifiers ignore case, so Path_RealTek_Blue_Tooth and Path_Realtek_Blue_Tooth
-            ' name the same member.
             Click_Path_Realtek_Blue_Tooth = Current_Drive + Path_RealTek_Blue_Tooth
             File_Wait_and_Exit(Click_Path_Realtek_Blue_Tooth)
         Catch ex As Exception

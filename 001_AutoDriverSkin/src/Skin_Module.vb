@@ -76,12 +76,8 @@ Partial Module Skin_Module
     Public Intel_ChipsetItem_Exist As Integer = 0
     Public Intel_LANItem_Exist As Integer = 0
     Public Realtek_LANItem_Exist As Integer = 0
-    ''' <summary>
-    ''' Intel_AHCIItemExist and Realtek_AHCIItemExist have no underscore before "Exist", unlike most
-    ''' flags in this list. Use the names exactly as written.
-    ''' </summary>
-    Public Intel_AHCIItemExist As Integer = 0
-    Public Realtek_AHCIItemExist As Integer = 0
+    Public Intel_AHCIItem_Exist As Integer = 0
+    Public Realtek_AHCIItem_Exist As Integer = 0
     Public Intel_SATA_RAIDItem_Exist As Integer = 0
     Public Intel_SATA_RAID_UtilityItem_Exist As Integer = 0
     Public Intel_VGAItem_Exist As Integer = 0
@@ -103,11 +99,7 @@ Partial Module Skin_Module
     Public LSI_SAS_RAIDItem_3008_Exist As Integer = 0
     Public LSI_SAS_RAIDItem_2308_Exist As Integer = 0
     Public LSI_SAS_RAID_UtilityItem_Exist As Integer = 0
-    ''' <summary>
-    ''' The flag is spelled "Realteck" while its checkbox and labels are spelled "Realtek". Search
-    ''' for both spellings when tracing the audio package.
-    ''' </summary>
-    Public Realteck_AudioItem_Exist As Integer = 0
+    Public Realtek_AudioItem_Exist As Integer = 0
     Public Intel_AudioItem_Exist As Integer = 0
     Public Intel_Wifi_Exist As Integer = 0
     Public Intel_Blue_Tooth_Exist As Integer = 0
@@ -302,15 +294,10 @@ Partial Module Skin_Module
     Dim Build_Aspeed_VGA_TextBox As New Label
     Dim Build_Intel_USB3_Label As New Label
     Dim Build_Intel_USB3_Button As New Label
-    ''' <summary>
-    ''' These two break the Build_ prefix used by every other triplet. They are named
-    ''' Intel_Build_USB3_TextBox and Etron_Build_USB3_TextBox, so a search for
-    ''' "Build_Intel_USB3_TextBox" finds nothing.
-    ''' </summary>
-    Dim Intel_Build_USB3_TextBox As New Label
+    Dim Build_Intel_USB3_TextBox As New Label
     Dim Build_Etron_USB3_Label As New Label
     Dim Build_Etron_USB3_Button As New Label
-    Dim Etron_Build_USB3_TextBox As New Label
+    Dim Build_Etron_USB3_TextBox As New Label
     Dim Build_Intel_ME_SPS_Label As New Label
     Dim Build_Intel_ME_SPS_Button As New Label
     Dim Build_Intel_ME_SPS_TextBox As New Label

@@ -81,7 +81,7 @@ Structure SYSTEM_INFO
 
     Public Shared Function IsPlatformX64() As Boolean
         Dim systemInfo As SYSTEM_INFO
-        Dim isX64stae As Boolean = False
+        Dim isX64 As Boolean = False
         Dim oInfo As System.OperatingSystem = System.Environment.OSVersion
         ' GetNativeSystemInfo exists only from version 5.1 on. Older systems are reported as not
         ' 64-bit.
@@ -91,12 +91,12 @@ Structure SYSTEM_INFO
             ' False.
             Select Case systemInfo.wProcessorArchitecture
                 Case Form1.PROCESSOR_ARCHITECTURE_IA64
-                    isX64stae = True
+                    isX64 = True
                 Case Form1.PROCESSOR_ARCHITECTURE_AMD64
-                    isX64stae = True
+                    isX64 = True
             End Select
         End If
-        Return isX64stae
+        Return isX64
     End Function
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
@@ -122,9 +122,7 @@ Structure SYSTEM_INFO
         End If
         Dim ItemFile_Name As String
         ItemFile_Name = "ProjectItem.ini"
-        Dim strQuery As String
-        strQuery = "Select * From Win32_Processor"
-        Dim SearchProcess As New Management.ManagementObjectSearcher(strQuery)
+        Dim SearchProcess As New Management.ManagementObjectSearcher("Select * From Win32_Processor")
 
         Dim moItem As ManagementObject
         Dim processorName As String
@@ -144,13 +142,11 @@ Structure SYSTEM_INFO
             End If
         Next
         OS_Driver_File_Path = Current_Drive + "\" + ItemFile_Name
-        Dim File_Error As String = "Driver CD Lost File or not a valid file or directory"
-
         If System.IO.File.Exists(OS_Driver_File_Path) Then
             ''open the seleted ini file
             My.Computer.FileSystem.OpenTextFileReader(OS_Driver_File_Path).Close()
         Else
-            MsgBox(File_Error)
+            MsgBox("Driver CD Lost File or not a valid file or directory")
             System.Environment.Exit(System.Environment.ExitCode)
         End If
         Dim srReader As New System.IO.StreamReader(Current_Drive + "\" + ItemFile_Name)
@@ -175,24 +171,18 @@ Structure SYSTEM_INFO
         Loop Until Scan_Line Is Nothing
         srReader.Close()
 
-        Dim File_array As String()
-        File_array = IO.Directory.GetFiles(Current_Drive + "\", ItemFile_Name, SearchOption.TopDirectoryOnly)
-
-        For i As Integer = 0 To File_array.Length - 1
-        Next
-
         GetOSVersion = My.Computer.Info.OSVersion.ToString()
         ' Keeps the first three characters of the version string. For example, "6.1.7601" gives
         ' "6.1", but "10.0.19045" gives "10.".
         GetOSVersion = GetOSVersion.Substring(0, 3)
 
-        Dim CurrentUserKey As RegistryKey
+        Dim SoftwareKey As RegistryKey
 
         ' Opening SOFTWARE for writing needs administrative rights.
-        CurrentUserKey = Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
+        SoftwareKey = Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
         Dim InstallRun_CheckExist As RegistryKey
-        InstallRun_CheckExist = CurrentUserKey.OpenSubKey("InstallRun", False)
-        CurrentUserKey.Close()
+        InstallRun_CheckExist = SoftwareKey.OpenSubKey("InstallRun", False)
+        SoftwareKey.Close()
 
         ' Only the presence of the InstallRun subkey is checked. Its values are not read.
         If InstallRun_CheckExist Is Nothing Then

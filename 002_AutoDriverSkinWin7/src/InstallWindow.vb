@@ -108,7 +108,6 @@ Public Class InstallWindow
     Sub Execute_Silent_Command_Change_Export(ByVal Driver_Path As String, ByVal Silent_Command As String, ByVal export_Command As String,
                                 ByVal Installed_Check As String,
                                 ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
-        Dim iSComplete As Integer = 0
         ' Check for cancellation at the start 
         ' to avoid unnecessary processing 
         If (worker.CancellationPending = True) Then
@@ -177,7 +176,6 @@ Public Class InstallWindow
     ''' </summary>
     Sub Execute_Silent_Command(ByVal Driver_Path As String, ByVal Silent_Command As String,
                                ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
-        Dim iSComplete As Integer = 0
         ' Check for cancellation at the start 
         ' to avoid unnecessary processing 
         If (worker.CancellationPending = True) Then
@@ -241,7 +239,6 @@ Public Class InstallWindow
     ''' </summary>
     Sub Execute_Silent_SMICommand(ByVal Driver_Path As String, ByVal Silent_Command As String,
                                   ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
-        Dim iSComplete As Integer = 0
         ' Check for cancellation at the start 
         ' to avoid unnecessary processing 
         If (worker.CancellationPending = True) Then
@@ -387,7 +384,7 @@ Public Class InstallWindow
                         End If
                     End If
                 Case 7
-                    If Intel_AHCIItemExist Like "1" Then
+                    If Intel_AHCIItem_Exist Like "1" Then
                         If Intel_AHCI_CheckBox.Checked Then
                             TaskItem = TaskItem & ",7"
                         End If
@@ -459,7 +456,7 @@ Public Class InstallWindow
                         End If
                     End If
                 Case 21
-                    If Realteck_AudioItem_Exist Like "1" Then
+                    If Realtek_AudioItem_Exist Like "1" Then
                         If Realtek_Audio_CheckBox.Checked Then
                             TaskItem = TaskItem & ",21"
                         End If
@@ -746,7 +743,7 @@ Public Class InstallWindow
 
 
                     Case "7"
-                        If Intel_AHCIItemExist Like "1" Then
+                        If Intel_AHCIItem_Exist Like "1" Then
 
                             Intel_AHCI_CheckBox.Checked = True
 
@@ -843,7 +840,7 @@ Public Class InstallWindow
 
 
                     Case "21"
-                        If Realteck_AudioItem_Exist Like "1" Then
+                        If Realtek_AudioItem_Exist Like "1" Then
 
                             Realtek_Audio_CheckBox.Checked = True
 
@@ -1298,7 +1295,7 @@ Public Class InstallWindow
                         End If
 
                     Case 7
-                        If Intel_AHCIItemExist Like "1" Then
+                        If Intel_AHCIItem_Exist Like "1" Then
                             If Intel_AHCI_CheckBox.Checked Then
                                 Label2.Text = "Intel AHCI Start Install Please Wait..."
 
@@ -1450,7 +1447,7 @@ Public Class InstallWindow
                         End If
 
                     Case 21
-                        If Realteck_AudioItem_Exist Like "1" Then
+                        If Realtek_AudioItem_Exist Like "1" Then
                             If Realtek_Audio_CheckBox.Checked Then
                                 Label2.Text = "Realtek Audio Start Install Please Wait..."
 
@@ -2089,25 +2086,23 @@ Public Class InstallWindow
     Sub End_One_Key()
         Dim isFileExisting As Boolean
         Dim RegKey_local As RegistryKey
-        Dim str As String
         Dim TargetDirectory As String
-        Dim t = Space(255)
-        Dim r As Long
+        Dim System_Dir = Space(255)
         ' The 255-space buffer receives the system folder path followed by a null character.
-        r = GetSystemDirectory(t, 255)
+        GetSystemDirectory(System_Dir, 255)
         ' The result is cut at the first null, leaving for example "C:\Windows\System32".
-        t = Strings.Left(t, InStr(1, t, vbNullChar) - 1)
+        System_Dir = Strings.Left(System_Dir, InStr(1, System_Dir, vbNullChar) - 1)
         ' The Replace below is case-sensitive, so the path is lowercased first to make "system32"
         ' match.
-        t = LCase(t)
+        System_Dir = LCase(System_Dir)
         ' "c:\windows\system32" becomes "c:\windows\SysWOW64". That folder exists only on 64-bit
         ' Windows, which decides the target. Windows paths ignore case, so the mixed case does no
         ' harm.
-        Dim WinDir64 = t.Replace("system32", "SysWOW64")
+        Dim WinDir64 = System_Dir.Replace("system32", "SysWOW64")
         If My.Computer.FileSystem.DirectoryExists(WinDir64) Then
             TargetDirectory = WinDir64
         Else
-            TargetDirectory = t
+            TargetDirectory = System_Dir
         End If
         isFileExisting = My.Computer.FileSystem.FileExists(TargetDirectory & "\" & "ProStartSu.exe")
         If isFileExisting Then
@@ -2150,23 +2145,22 @@ Public Class InstallWindow
     ''' restart the machine.
     ''' </summary>
     Sub One_Key_Install_Button_Click(sender As Object, e As EventArgs)
-        Dim str As String
         Dim TargetDirectory As String
 
-        Dim t = Space(255)
-        GetSystemDirectory(t, 255)
-        t = Strings.Left(t, InStr(1, t, vbNullChar) - 1)
-        t = LCase(t)
+        Dim System_Dir = Space(255)
+        GetSystemDirectory(System_Dir, 255)
+        System_Dir = Strings.Left(System_Dir, InStr(1, System_Dir, vbNullChar) - 1)
+        System_Dir = LCase(System_Dir)
 
         ' Same system-folder choice as in End_One_Key. The two must agree, or cleanup looks for
         ' ProStartSu.exe in a different folder from the one it was copied to.
-        Dim WinDir64 = t.Replace("system32", "SysWOW64")
+        Dim WinDir64 = System_Dir.Replace("system32", "SysWOW64")
         Dim RegKey_local As RegistryKey
         Dim key As RegistryKey
         If My.Computer.FileSystem.DirectoryExists(WinDir64) Then
             TargetDirectory = WinDir64
         Else
-            TargetDirectory = t
+            TargetDirectory = System_Dir
         End If
         RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
         RegKey_local.CreateSubKey("InstallRun")
@@ -2193,7 +2187,7 @@ Public Class InstallWindow
         If Form1.IsPlatformX64() Then
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Run", True)
 
-            If t IsNot Nothing Then
+            If System_Dir IsNot Nothing Then
                 ' The value stores both paths quoted: "c:\windows\SysWOW64\ProStartSu.exe"
                 ' "D:\Setup\App.exe". This keeps paths with spaces intact.
                 RegKey_local.SetValue("DriverInstall", """" + TargetDirectory + "\ProStartSu.exe"" """ + System.Reflection.Assembly.GetExecutingAssembly.Location + """")
@@ -2212,7 +2206,7 @@ Public Class InstallWindow
         Else
             RegKey_local = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
 
-            If t IsNot Nothing Then
+            If System_Dir IsNot Nothing Then
                 RegKey_local.SetValue("DriverInstall", """" + TargetDirectory + "\ProStartSu.exe"" """ + System.Reflection.Assembly.GetExecutingAssembly.Location + """")
             Else
                 RegKey_local.SetValue("DriverInstall", System.Reflection.Assembly.GetExecutingAssembly.Location)

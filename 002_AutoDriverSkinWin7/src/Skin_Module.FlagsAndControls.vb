@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Management
-Imports AutoDriverSkinWin7.Data_Model
 
 Partial Module Skin_Module
 
@@ -51,8 +50,8 @@ Partial Module Skin_Module
     Public Intel_ChipsetItem_Exist As Integer = 0
     Public Intel_LANItem_Exist As Integer = 0
     Public Realtek_LANItem_Exist As Integer = 0
-    Public Intel_AHCIItemExist As Integer = 0
-    Public Realtek_AHCIItemExist As Integer = 0
+    Public Intel_AHCIItem_Exist As Integer = 0
+    Public Realtek_AHCIItem_Exist As Integer = 0
     Public Intel_SATA_RAIDItem_Exist As Integer = 0
     Public Intel_SATA_RAID_UtilityItem_Exist As Integer = 0
     Public Intel_VGAItem_Exist As Integer = 0
@@ -68,7 +67,7 @@ Partial Module Skin_Module
     Public LSI_SAS_RAIDItem_3008_Exist As Integer = 0
     Public LSI_SAS_RAIDItem_2308_Exist As Integer = 0
     Public LSI_SAS_RAID_UtilityItem_Exist As Integer = 0
-    Public Realteck_AudioItem_Exist As Integer = 0
+    Public Realtek_AudioItem_Exist As Integer = 0
     Public Intel_AudioItem_Exist As Integer = 0
     Public Intel_Wifi_Exist As Integer = 0
     Public Intel_Blue_Tooth_Exist As Integer = 0
@@ -179,10 +178,10 @@ Partial Module Skin_Module
 
     Dim Build_Intel_USB3_Label As New Label
     Dim Build_Intel_USB3_Button As New Label
-    Dim Intel_Build_USB3_TextBox As New Label
+    Dim Build_Intel_USB3_TextBox As New Label
     Dim Build_Etron_USB3_Label As New Label
     Dim Build_Etron_USB3_Button As New Label
-    Dim Etron_Build_USB3_TextBox As New Label
+    Dim Build_Etron_USB3_TextBox As New Label
 
     Public Intel_USB3_CheckBox As New System.Windows.Forms.CheckBox
     Public Etron_USB3_CheckBox As New System.Windows.Forms.CheckBox

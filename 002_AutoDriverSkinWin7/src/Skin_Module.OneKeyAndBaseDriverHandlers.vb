@@ -28,7 +28,7 @@ Partial Module Skin_Module
                     Realtek_LAN_CheckBox.Checked = True             'Realtek LAN
                 End If
 
-                If Intel_AHCIItemExist <> 0 AndAlso OneKeyInstall_Flag = 1 Then
+                If Intel_AHCIItem_Exist <> 0 AndAlso OneKeyInstall_Flag = 1 Then
                     Intel_AHCI_CheckBox.Checked = True              'Intel AHCI
                 Else
                     Intel_AHCI_CheckBox.Checked = False             'Intel AHCI
@@ -105,7 +105,7 @@ Partial Module Skin_Module
                     LSI_SAS_RAID_Utility_CheckBox.Checked = False
                 End If
 
-                If Realteck_AudioItem_Exist <> 0 Then        'Realtek Audio
+                If Realtek_AudioItem_Exist <> 0 Then        'Realtek Audio
                     Realtek_Audio_CheckBox.Checked = True
                 End If
 

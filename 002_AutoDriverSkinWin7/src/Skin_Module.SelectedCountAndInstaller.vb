@@ -24,7 +24,7 @@ Partial Module Skin_Module
             If Realtek_LANItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If Intel_AHCI_CheckBox.Checked = True Then
-            If Intel_AHCIItemExist Like "1" Then CheckedCount = CheckedCount + 1
+            If Intel_AHCIItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If Intel_SATA_RAID_CheckBox.Checked = True Then
             If Intel_SATA_RAIDItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
@@ -72,7 +72,7 @@ Partial Module Skin_Module
             If LSI_SAS_RAID_UtilityItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If Realtek_Audio_CheckBox.Checked = True Then
-            If Realteck_AudioItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
+            If Realtek_AudioItem_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If Intel_Audio_CheckBox.Checked = True Then
             If Intel_AudioItem_Exist Like "1" Then CheckedCount = CheckedCount + 1

@@ -10,38 +10,38 @@ Partial Module Skin_Module
     End Sub
 
     Function GetIntString(ByVal Temp_VIDDID As String)
-        Dim Temp As String = 0
-        Dim List As String
+        Dim Check_Device As String = 0
+        Dim strItem As String
         Temp_VIDDID = Temp_VIDDID.Substring(0, 7)
-        VenderID = Temp_VIDDID.Substring(0, 3)
+        VendorID = Temp_VIDDID.Substring(0, 3)
         DeviceID = Temp_VIDDID.Substring(3)
 
-        For Each List In DeviceList
+        For Each strItem In DeviceList
             ' Both parts only need to appear somewhere in the same DeviceList line, not next to
             ' each other.
-            If List Like "*" & VenderID & "*" And List Like "*" & DeviceID & "*" Then
-                Temp = 1
+            If strItem Like "*" & VendorID & "*" And strItem Like "*" & DeviceID & "*" Then
+                Check_Device = 1
             End If
         Next
-        Return Temp
+        Return Check_Device
     End Function
 
 
     Function GetVIDDIDString(ByVal Temp_VIDDID As String) As Object
-        Dim Temp As String = 0
-        Dim List As String
+        Dim Check_Device As String = 0
+        Dim strItem As String
 
         Temp_VIDDID = Temp_VIDDID.Substring(0, 8)
-        VenderID = Temp_VIDDID.Substring(0, 4)
+        VendorID = Temp_VIDDID.Substring(0, 4)
         DeviceID = Temp_VIDDID.Substring(4)
 
 
-        For Each List In DeviceList
-            If List Like "*" & VenderID & "*" And List Like "*" & DeviceID & "*" Then
-                Temp = 1
+        For Each strItem In DeviceList
+            If strItem Like "*" & VendorID & "*" And strItem Like "*" & DeviceID & "*" Then
+                Check_Device = 1
             End If
         Next
-        Return Temp
+        Return Check_Device
     End Function
     Function Set_VID_DID_Flag(ByVal Scan_Line As String, ByVal SkipChar As Integer) As Object
         Dim VIDDID_Flag As String = 0
@@ -143,23 +143,23 @@ Partial Module Skin_Module
 
     Function Load_projectitem()
 
-        Dim path As System.IO.StreamReader
+        Dim reader As System.IO.StreamReader
 
         ' ProjectItem.ini, when present, takes precedence over the processor-specific files.
         If IO.File.Exists(Current_Drive & "\ProjectItem.ini") Then
-            path = New IO.StreamReader(Current_Drive & "\ProjectItem.ini")
+            reader = New IO.StreamReader(Current_Drive & "\ProjectItem.ini")
         Else
             ' Each CPU_Info call runs the WMI query again.
             If CPU_Info() Like "*Core*" Then
-                path = New IO.StreamReader(Current_Drive & "\ProjectItem_Core.ini")
+                reader = New IO.StreamReader(Current_Drive & "\ProjectItem_Core.ini")
             ElseIf CPU_Info() Like "*Celeron*" Then
-                path = New IO.StreamReader(Current_Drive & "\ProjectItem_Celeron.ini")
+                reader = New IO.StreamReader(Current_Drive & "\ProjectItem_Celeron.ini")
             End If
         End If
 
 
         ' The caller owns the returned reader and must close it.
-        Return path
+        Return reader
     End Function
 
 

@@ -230,8 +230,6 @@ Partial Module Skin_Module
     End Sub
     Private Sub Realtek_Blue_Tooth_Button_Click(sender As System.Object, e As System.EventArgs)
         Try
-            ' Visual Basic identifiers ignore case, so Path_RealTek_Blue_Tooth names the same
-            ' member as a declaration spelled Path_Realtek_Blue_Tooth.
             Click_Path_Realtek_Blue_Tooth = Current_Drive & Path_RealTek_Blue_Tooth
             Call File_Wait_and_Exit(Click_Path_Realtek_Blue_Tooth)
         Catch ex As Exception
@@ -477,8 +475,6 @@ Partial Module Skin_Module
 
     Private Sub Microsoft_DotNet_Button_Click(sender As System.Object, e As System.EventArgs)
         Try
-            ' Click_Path_MicroSoft_DotNet and Path_MicroSoft_DotNet resolve case-insensitively as
-            ' well, whatever spelling their declarations use.
             Click_Path_MicroSoft_DotNet = Current_Drive & Path_MicroSoft_DotNet
             Call File_Wait_and_Exit(Click_Path_MicroSoft_DotNet)
         Catch ex As Exception
@@ -489,8 +485,6 @@ Partial Module Skin_Module
 
     Private Sub Microsoft_DotNet_CheckBox_Click(sender As System.Object, e As System.EventArgs)
         Try
-            ' Matched without regard to case, so MicroSoft_DotNet_CheckBox is the same control as
-            ' any declaration spelled Microsoft_DotNet_CheckBox.
             If MicroSoft_DotNet_CheckBox.Checked = True Then
                 MicroSoft_DotNet_CheckBox.Checked = True
             Else

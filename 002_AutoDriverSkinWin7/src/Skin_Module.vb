@@ -153,7 +153,7 @@ Partial Module Skin_Module
     Private PNP_Device As String
     Private Get_ModelName As String
     Private VIDDID_Info As String
-    Private VenderID As String
+    Private VendorID As String
     Private DeviceID As String
 
     ''' <summary>
