@@ -219,21 +219,21 @@ Public Class InstallWindow
     ''' Used when the target is run directly rather than through cmd.exe, e.g. msiexec.exe for the
     ''' Smart Connect package.
     ''' </summary>
-    Private Sub BackgroundWorkerSMI_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker_msi.DoWork
+    Private Sub BackgroundWorker_msi_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker_msi.DoWork
         ''worker -> by sender
         Dim bgw As BackgroundWorker = CType(sender, BackgroundWorker)
-        Execute_Silent_SMICommand(Driver_Path, Silent_Command, bgw, e)
+        Execute_Silent_MSICommand(Driver_Path, Silent_Command, bgw, e)
     End Sub
 
     ''' <summary> 
-    ''' Execute_Silent_SMICommand 
+    ''' Execute_Silent_MSICommand 
     ''' </summary>
     ''' <param name="Driver_Path"></param>
     ''' <param name="Silent_Command"></param>
     ''' <param name="worker"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Sub Execute_Silent_SMICommand(ByVal Driver_Path As String, ByVal Silent_Command As String, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Sub Execute_Silent_MSICommand(ByVal Driver_Path As String, ByVal Silent_Command As String, ByVal worker As BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs)
         debug_log(Driver_Path)
         If worker.CancellationPending = True Then
             e.Cancel = True
@@ -1457,11 +1457,10 @@ Public Class InstallWindow
                                 ' first space is taken as the installer's file name in the same
                                 ' folder. For example, the line "Setup.exe -x" yields Setup.exe.
                                 Dim Reader As New StreamReader(Current_Drive + My.Computer.FileSystem.GetParentPath(Path_Intel_Small_Business_Advantage) + "\Install.bat")
-                                Dim str As String = ""
-                                str = Reader.ReadLine
-                                Dim tt() As String
-                                tt = Split(str, " ")
-                                Driver_Path = Current_Drive + My.Computer.FileSystem.GetParentPath(Path_Intel_Small_Business_Advantage) + "\" + tt(0)
+                                Dim Command_Line As String = Reader.ReadLine
+                                Dim Command_Words() As String
+                                Command_Words = Split(Command_Line, " ")
+                                Driver_Path = Current_Drive + My.Computer.FileSystem.GetParentPath(Path_Intel_Small_Business_Advantage) + "\" + Command_Words(0)
                                 Silent_Command = "-3.1 -silent"
                                 BackgroundWorker1.RunWorkerAsync()
                                 While BackgroundWorker1.IsBusy
@@ -2093,7 +2092,7 @@ Public Class InstallWindow
             RestartPage.Visible = True
             RestartPage.BringToFront()
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
 
         End Try
     End Sub

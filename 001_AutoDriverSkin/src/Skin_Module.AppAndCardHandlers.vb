@@ -25,7 +25,7 @@ Partial Module Skin_Module
             ' Any exception from building the path or from File_Wait_and_Exit ends here. Only its
             ' message is shown and the handler returns normally, so the stack trace and exception
             ' type are not shown.
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         ' This runs after both a normal return and a caught exception, because the Catch block
         ' does not rethrow. The field holds a path only while File_Wait_and_Exit is running.
@@ -39,7 +39,7 @@ Partial Module Skin_Module
             Click_Path_MCU_app = Current_Drive & Path_MCU_app
             File_Wait_and_Exit(Click_Path_MCU_app)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_MCU_app = ""
     End Sub
@@ -55,7 +55,7 @@ Partial Module Skin_Module
             Click_Path_i219_Intel_Lan = Current_Drive & Path_i219_Intel_Lan
             File_Wait_and_Exit(Click_Path_i219_Intel_Lan)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_i219_Intel_Lan = ""
     End Sub
@@ -71,7 +71,7 @@ Partial Module Skin_Module
                 i219_Intel_Lan_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -82,7 +82,7 @@ Partial Module Skin_Module
             Click_Path_i210_Intel_Lan = Current_Drive & Path_i210_Intel_Lan
             File_Wait_and_Exit(Click_Path_i210_Intel_Lan)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_i210_Intel_Lan = ""
     End Sub
@@ -99,7 +99,7 @@ Partial Module Skin_Module
                 i210_Intel_Lan_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -110,7 +110,7 @@ Partial Module Skin_Module
             Click_Path_CIOPB_COM_Card = Current_Drive & Path_CIOPB_COM_Card
             File_Wait_and_Exit(Click_Path_CIOPB_COM_Card)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_CIOPB_COM_Card = ""
     End Sub
@@ -122,7 +122,7 @@ Partial Module Skin_Module
             Click_Path_NIS = Current_Drive & Path_NIS
             File_Wait_and_Exit(Click_Path_NIS)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_NIS = ""
     End Sub
@@ -135,7 +135,7 @@ Partial Module Skin_Module
             Click_Path_USB_patch = Current_Drive & Path_USB_patch
             File_Wait_and_Exit(Click_Path_USB_patch)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_USB_patch = ""
     End Sub
@@ -147,7 +147,7 @@ Partial Module Skin_Module
             Click_Path_USB_Compatibility_patch = Current_Drive & Path_USB_Compatibility_patch
             File_Wait_and_Exit(Click_Path_USB_Compatibility_patch)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_USB_Compatibility_patch = ""
     End Sub
@@ -164,7 +164,7 @@ Partial Module Skin_Module
             Click_Path_GTX1060_Nvidia_Geforce = Current_Drive & Path_GTX1060_Nvidia_Geforce
             File_Wait_and_Exit(Click_Path_GTX1060_Nvidia_Geforce)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_GTX1060_Nvidia_Geforce = ""
     End Sub
@@ -180,7 +180,7 @@ Partial Module Skin_Module
                 GTX1060_Nvidia_Geforce_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -191,7 +191,7 @@ Partial Module Skin_Module
             Click_Path_GTX1050Ti_1060_Nvidia_Geforce = Current_Drive & Path_GTX1050Ti_1060_Nvidia_Geforce
             File_Wait_and_Exit(Click_Path_GTX1050Ti_1060_Nvidia_Geforce)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_GTX1050Ti_1060_Nvidia_Geforce = ""
     End Sub
@@ -207,7 +207,7 @@ Partial Module Skin_Module
                 GTX1050Ti_1060_Nvidia_Geforce_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -218,7 +218,7 @@ Partial Module Skin_Module
             Click_Path_COM_Port = Current_Drive & Path_COM_Port
             File_Wait_and_Exit(Click_Path_COM_Port)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_COM_Port = ""
     End Sub
@@ -234,7 +234,7 @@ Partial Module Skin_Module
                 COM_Port_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -245,7 +245,7 @@ Partial Module Skin_Module
             Click_Path_MSR_app = Current_Drive & Path_MSR_app
             File_Wait_and_Exit(Click_Path_MSR_app)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_MSR_app = ""
     End Sub
@@ -257,7 +257,7 @@ Partial Module Skin_Module
             Click_Path_Intel_iOMT = Current_Drive & Path_Intel_iOMT
             File_Wait_and_Exit(Click_Path_Intel_iOMT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_iOMT = ""
     End Sub
@@ -269,7 +269,7 @@ Partial Module Skin_Module
             Click_Path_CIBGA_Card_LAN = Current_Drive & Path_CIBGA_Card_LAN
             File_Wait_and_Exit(Click_Path_CIBGA_Card_LAN)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_CIBGA_Card_LAN = ""
     End Sub
@@ -283,7 +283,7 @@ Partial Module Skin_Module
             Click_Path_CIBGA_Card_COM = Current_Drive & Path_CIBGA_Card_COM
             File_Wait_and_Exit(Click_Path_CIBGA_Card_COM)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_CIBGA_Card_COM = ""
     End Sub
@@ -299,7 +299,7 @@ Partial Module Skin_Module
                 CIBGA_Card_COM_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -310,7 +310,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Audio_Icon = Current_Drive & Path_Realtek_Audio_Icon
             File_Wait_and_Exit(Click_Path_Realtek_Audio_Icon)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Audio_Icon = ""
     End Sub
@@ -322,7 +322,7 @@ Partial Module Skin_Module
             Click_Path_AMD_Chipset = Current_Drive & Path_AMD_Chipset
             File_Wait_and_Exit(Click_Path_AMD_Chipset)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_AMD_Chipset = ""
     End Sub
@@ -339,7 +339,7 @@ Partial Module Skin_Module
                 AMD_Chipset_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -350,7 +350,7 @@ Partial Module Skin_Module
             Click_Path_AMD_VGA = Current_Drive & Path_AMD_VGA
             File_Wait_and_Exit(Click_Path_AMD_VGA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_AMD_VGA = ""
     End Sub
@@ -366,7 +366,7 @@ Partial Module Skin_Module
                 AMD_VGA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -377,7 +377,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Audio_Console = Current_Drive & Path_Realtek_Audio_Console
             File_Wait_and_Exit(Click_Path_Realtek_Audio_Console)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Audio_Console = ""
     End Sub
@@ -389,7 +389,7 @@ Partial Module Skin_Module
             Click_Path_i225v_Intel_LAN = Current_Drive & Path_i225v_Intel_LAN
             File_Wait_and_Exit(Click_Path_i225v_Intel_LAN)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_i225v_Intel_LAN = ""
     End Sub
@@ -401,7 +401,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Dynamic_Tuning = Current_Drive & Path_Intel_Dynamic_Tuning
             File_Wait_and_Exit(Click_Path_Intel_Dynamic_Tuning)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Dynamic_Tuning = ""
     End Sub
@@ -417,7 +417,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Audio_Console_Update = Current_Drive & Path_Realtek_Audio_Console_Update
             File_Wait_and_Exit(Click_Path_Realtek_Audio_Console_Update)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Audio_Console_Update = ""
     End Sub
@@ -429,7 +429,7 @@ Partial Module Skin_Module
             Click_Path_AMD_Catalyst_Control_Center = Current_Drive & Path_AMD_Catalyst_Control_Center
             File_Wait_and_Exit(Click_Path_AMD_Catalyst_Control_Center)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
         Click_Path_AMD_Catalyst_Control_Center = ""
     End Sub

@@ -2936,7 +2936,7 @@ Partial Module Skin_Module
             reader.Dispose()
         Catch ex As Exception
             ' Only the exception's message is shown, not which line or entry failed.
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
 
     End Sub

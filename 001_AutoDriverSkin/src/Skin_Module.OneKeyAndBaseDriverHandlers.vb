@@ -188,7 +188,7 @@ Partial Module Skin_Module
             ' An exception stops the sweep part way through. Boxes written before the failure keep
             ' their new value, so the selection can end up partly applied, and the only trace is
             ' this message box.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -203,7 +203,7 @@ Partial Module Skin_Module
             ' unresponsive for the whole install.
             File_Wait_and_Exit(Click_Path_Intel_Chipset)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This reset sits outside the Try, so the module-level path is emptied whether the launch
         ' succeeded or threw. Other code that reads Click_Path_Intel_Chipset afterwards sees ""
@@ -224,7 +224,7 @@ Partial Module Skin_Module
                 Intel_Chipset_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -236,7 +236,7 @@ Partial Module Skin_Module
             Click_Path_Intel_LAN = Current_Drive + Path_Intel_LAN
             File_Wait_and_Exit(Click_Path_Intel_LAN)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is emptied after the Try, so it is cleared on both success and failure.
         Click_Path_Intel_LAN = ""
@@ -250,7 +250,7 @@ Partial Module Skin_Module
                 Intel_LAN_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -261,7 +261,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_LAN = Current_Drive + Path_Realtek_LAN
             File_Wait_and_Exit(Click_Path_Realtek_LAN)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is cleared on every exit path, including after a failed launch.
         Click_Path_Realtek_LAN = ""
@@ -275,7 +275,7 @@ Partial Module Skin_Module
                 Realtek_LAN_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -286,7 +286,7 @@ Partial Module Skin_Module
             Click_Path_Intel_AHCI = Current_Drive + Path_Intel_AHCI
             File_Wait_and_Exit(Click_Path_Intel_AHCI)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is reset unconditionally after the attempt.
         Click_Path_Intel_AHCI = ""
@@ -300,7 +300,7 @@ Partial Module Skin_Module
                 Intel_AHCI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -311,7 +311,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_AHCI = Current_Drive + Path_Realtek_AHCI
             File_Wait_and_Exit(Click_Path_Realtek_AHCI)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is cleared whether or not the setup ran.
         Click_Path_Realtek_AHCI = ""
@@ -329,7 +329,7 @@ Partial Module Skin_Module
                 Realtek_AHCI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -340,7 +340,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SATA_RAID = Current_Drive + Path_Intel_SATA_RAID
             File_Wait_and_Exit(Click_Path_Intel_SATA_RAID)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is reset after the Try, so it also runs after an exception.
         Click_Path_Intel_SATA_RAID = ""
@@ -354,7 +354,7 @@ Partial Module Skin_Module
                 Intel_SATA_RAID_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -365,7 +365,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SATA_RAID_Uty = Current_Drive + Path_Intel_SATA_RAID_Uty
             File_Wait_and_Exit(Click_Path_Intel_SATA_RAID_Uty)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is cleared on both success and failure.
         Click_Path_Intel_SATA_RAID_Uty = ""
@@ -379,7 +379,7 @@ Partial Module Skin_Module
                 Intel_SATA_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -389,7 +389,7 @@ Partial Module Skin_Module
             Click_Path_Intel_VGA = Current_Drive + Path_Intel_VGA
             File_Wait_and_Exit(Click_Path_Intel_VGA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is emptied after every attempt.
         Click_Path_Intel_VGA = ""
@@ -403,7 +403,7 @@ Partial Module Skin_Module
                 Intel_VGA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -414,7 +414,7 @@ Partial Module Skin_Module
             Click_Path_Aspeed_VGA = Current_Drive + Path_Aspeed_VGA
             File_Wait_and_Exit(Click_Path_Aspeed_VGA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is reset unconditionally.
         Click_Path_Aspeed_VGA = ""
@@ -428,7 +428,7 @@ Partial Module Skin_Module
                 Aspeed_VGA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -439,7 +439,7 @@ Partial Module Skin_Module
             Click_Path_Intel_USB3 = Current_Drive + Path_Intel_USB3
             File_Wait_and_Exit(Click_Path_Intel_USB3)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is cleared even when the launch threw.
         Click_Path_Intel_USB3 = ""
@@ -455,7 +455,7 @@ Partial Module Skin_Module
                 Intel_USB3_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -465,7 +465,7 @@ Partial Module Skin_Module
             Click_Path_Etron_USB3 = Current_Drive + Path_Etron_USB3
             File_Wait_and_Exit(Click_Path_Etron_USB3)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is cleared on every exit path.
         Click_Path_Etron_USB3 = ""
@@ -479,7 +479,7 @@ Partial Module Skin_Module
                 Etron_USB3_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -490,7 +490,7 @@ Partial Module Skin_Module
             Click_Path_Intel_ME_SPS = Current_Drive + Path_Intel_ME_SPS
             File_Wait_and_Exit(Click_Path_Intel_ME_SPS)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This is reset after the Try, regardless of the outcome.
         Click_Path_Intel_ME_SPS = ""
@@ -504,7 +504,7 @@ Partial Module Skin_Module
                 Intel_ME_SPS_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 

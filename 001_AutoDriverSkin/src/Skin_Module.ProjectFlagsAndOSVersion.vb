@@ -62,7 +62,7 @@ Partial Module Skin_Module
 
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub

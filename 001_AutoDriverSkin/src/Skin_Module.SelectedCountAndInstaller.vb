@@ -469,7 +469,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -33,7 +33,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             ' Any exception from building the path or launching is shown to the user and does not
             ' propagate out of the click.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This sits after End Try so it runs on success and failure alike, leaving the path empty
         ' between clicks.
@@ -52,7 +52,7 @@ Partial Module Skin_Module
                 Intel_ME_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -73,7 +73,7 @@ Partial Module Skin_Module
             Click_Path_Marvell_RAID = Current_Drive + Path_Marvell_RAID
             File_Wait_and_Exit(Click_Path_Marvell_RAID)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' Cleared on both the success and the failure path.
         Click_Path_Marvell_RAID = ""
@@ -89,7 +89,7 @@ Partial Module Skin_Module
                 Mar_RAID_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -103,7 +103,7 @@ Partial Module Skin_Module
             Click_Path_Marvell_SATA = Current_Drive + Path_Marvell_SATA
             File_Wait_and_Exit(Click_Path_Marvell_SATA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Marvell_SATA = ""
     End Sub
@@ -115,7 +115,7 @@ Partial Module Skin_Module
                 Mar_SATA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -130,7 +130,7 @@ Partial Module Skin_Module
             Click_Path_Marvell_RAID_Uty = Current_Drive + Path_Marvell_RAID_Uty
             File_Wait_and_Exit(Click_Path_Marvell_RAID_Uty)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Marvell_RAID_Uty = ""
     End Sub
@@ -142,7 +142,7 @@ Partial Module Skin_Module
                 Mar_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -161,7 +161,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SAS_RAID = Current_Drive + Path_Intel_SAS_RAID
             File_Wait_and_Exit(Click_Path_Intel_SAS_RAID)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SAS_RAID = ""
     End Sub
@@ -173,7 +173,7 @@ Partial Module Skin_Module
                 Intel_SAS_RAID_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -188,7 +188,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SAS_RAID_Uty = Current_Drive + Path_Intel_SAS_RAID_Uty
             File_Wait_and_Exit(Click_Path_Intel_SAS_RAID_Uty)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SAS_RAID_Uty = ""
     End Sub
@@ -200,7 +200,7 @@ Partial Module Skin_Module
                 Intel_SAS_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -219,7 +219,7 @@ Partial Module Skin_Module
             Click_Path_LSI_SAS_RAID_3008 = Current_Drive + Path_LSI_SAS_RAID_3008
             File_Wait_and_Exit(Click_Path_LSI_SAS_RAID_3008)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_LSI_SAS_RAID_3008 = ""
     End Sub
@@ -231,7 +231,7 @@ Partial Module Skin_Module
                 LSI_SAS_RAID_3008_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -246,7 +246,7 @@ Partial Module Skin_Module
             Click_Path_LSI_SAS_RAID_2308 = Current_Drive + Path_LSI_SAS_RAID_2308
             File_Wait_and_Exit(Click_Path_LSI_SAS_RAID_2308)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_LSI_SAS_RAID_2308 = ""
     End Sub
@@ -258,7 +258,7 @@ Partial Module Skin_Module
                 LSI_SAS_RAID_2308_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -273,7 +273,7 @@ Partial Module Skin_Module
             Click_Path_LSI_SAS_RAID_Uty = Current_Drive + Path_LSI_SAS_RAID_Uty
             File_Wait_and_Exit(Click_Path_LSI_SAS_RAID_Uty)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_LSI_SAS_RAID_Uty = ""
     End Sub
@@ -285,7 +285,7 @@ Partial Module Skin_Module
                 LSI_SAS_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -304,7 +304,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Audio = Current_Drive + Path_Realtek_Audio
             File_Wait_and_Exit(Click_Path_Realtek_Audio)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Audio = ""
     End Sub
@@ -316,7 +316,7 @@ Partial Module Skin_Module
                 Realtek_Audio_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -331,7 +331,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Audio = Current_Drive + Path_Intel_Audio
             File_Wait_and_Exit(Click_Path_Intel_Audio)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Audio = ""
     End Sub
@@ -343,7 +343,7 @@ Partial Module Skin_Module
                 Intel_Audio_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -362,7 +362,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Wifi = Current_Drive + Path_Realtek_Wifi
             File_Wait_and_Exit(Click_Path_Realtek_Wifi)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Wifi = ""
     End Sub
@@ -374,7 +374,7 @@ Partial Module Skin_Module
                 Realtek_Wifi_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -389,7 +389,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Blue_Tooth = Current_Drive + Path_RealTek_Blue_Tooth
             File_Wait_and_Exit(Click_Path_Realtek_Blue_Tooth)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Blue_Tooth = ""
     End Sub
@@ -401,7 +401,7 @@ Partial Module Skin_Module
                 Realtek_Blue_Tooth_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -416,7 +416,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Wifi = Current_Drive + Path_Intel_Wifi
             File_Wait_and_Exit(Click_Path_Intel_Wifi)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Wifi = ""
     End Sub
@@ -428,7 +428,7 @@ Partial Module Skin_Module
                 Intel_Wifi_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -443,7 +443,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Blue_Tooth = Current_Drive + Path_Intel_Blue_Tooth
             File_Wait_and_Exit(Click_Path_Intel_Blue_Tooth)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Blue_Tooth = ""
     End Sub
@@ -455,7 +455,7 @@ Partial Module Skin_Module
                 Intel_Blue_Tooth_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -474,7 +474,7 @@ Partial Module Skin_Module
             Click_Path_Intel_NFC = Current_Drive + Path_Intel_NFC
             File_Wait_and_Exit(Click_Path_Intel_NFC)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_NFC = ""
     End Sub
@@ -486,7 +486,7 @@ Partial Module Skin_Module
                 Intel_NFC_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -501,7 +501,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SIO = Current_Drive + Path_Intel_SIO
             File_Wait_and_Exit(Click_Path_Intel_SIO)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SIO = ""
     End Sub
@@ -513,7 +513,7 @@ Partial Module Skin_Module
                 Intel_SIO_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -528,7 +528,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Smart_Connect = Current_Drive + Path_Intel_Smart_Connect
             File_Wait_and_Exit(Click_Path_Intel_Smart_Connect)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Smart_Connect = ""
     End Sub
@@ -540,7 +540,7 @@ Partial Module Skin_Module
                 Intel_Smart_Connect_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -555,7 +555,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Small_Business_Advantage = Current_Drive + Path_Intel_Small_Business_Advantage
             File_Wait_and_Exit(Click_Path_Intel_Small_Business_Advantage)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Small_Business_Advantage = ""
     End Sub
@@ -567,7 +567,7 @@ Partial Module Skin_Module
                 Intel_Small_Business_Advantage_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -586,7 +586,7 @@ Partial Module Skin_Module
             Click_Path_MicroSoft_3D_HotFix = Current_Drive + Path_MicroSoft_3D_HotFix
             File_Wait_and_Exit(Click_Path_MicroSoft_3D_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_MicroSoft_3D_HotFix = ""
     End Sub
@@ -598,7 +598,7 @@ Partial Module Skin_Module
                 MicroSoft_3D_HotFix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -614,7 +614,7 @@ Partial Module Skin_Module
             Click_Path_MicroSoft_ME_HotFix = Current_Drive + Path_MicroSoft_ME_HotFix
             File_Wait_and_Exit(Click_Path_MicroSoft_ME_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_MicroSoft_ME_HotFix = ""
     End Sub
@@ -630,7 +630,7 @@ Partial Module Skin_Module
                 MicroSoft_ME_HotFix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region

@@ -13,7 +13,7 @@ Partial Module Skin_Module
             Click_Path_USB_PowerOn_Patch = Current_Drive & Path_USB_PowerOn_Patch
             File_Wait_and_Exit(Click_Path_USB_PowerOn_Patch)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_USB_PowerOn_Patch = ""
     End Sub
@@ -26,7 +26,7 @@ Partial Module Skin_Module
                 NORRANO_USB_Patch_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -38,7 +38,7 @@ Partial Module Skin_Module
             Click_Path_NFC_Utility = Current_Drive & Path_NFC_Utility
             File_Wait_and_Exit(Click_Path_NFC_Utility)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_NFC_Utility = ""
     End Sub
@@ -51,7 +51,7 @@ Partial Module Skin_Module
                 NFC_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -63,7 +63,7 @@ Partial Module Skin_Module
             Click_Path_MicroSoft_DotNet = Current_Drive & Path_MicroSoft_DotNet
             File_Wait_and_Exit(Click_Path_MicroSoft_DotNet)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_MicroSoft_DotNet = ""
     End Sub
@@ -76,7 +76,7 @@ Partial Module Skin_Module
                 MicroSoft_DotNet_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -88,7 +88,7 @@ Partial Module Skin_Module
             Click_Path_NORRANO_Management_UI = Current_Drive & Path_NORRANO_Management_UI
             File_Wait_and_Exit(Click_Path_NORRANO_Management_UI)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_NORRANO_Management_UI = ""
     End Sub
@@ -101,7 +101,7 @@ Partial Module Skin_Module
                 NORRANO_Management_UI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -113,7 +113,7 @@ Partial Module Skin_Module
             Click_Path_NORRANO_Management_CMD = Current_Drive & Path_NORRANO_Management_CMD
             File_Wait_and_Exit(Click_Path_NORRANO_Management_CMD)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_NORRANO_Management_CMD = ""
     End Sub
@@ -126,7 +126,7 @@ Partial Module Skin_Module
                 NORRANO_Management_CMD_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -138,7 +138,7 @@ Partial Module Skin_Module
             Click_Path_Intel_MBI = Current_Drive & Path_Intel_MBI
             File_Wait_and_Exit(Click_Path_Intel_MBI)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_MBI = ""
     End Sub
@@ -151,7 +151,7 @@ Partial Module Skin_Module
                 Intel_MBI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -163,7 +163,7 @@ Partial Module Skin_Module
             Click_Path_Intel_TXE = Current_Drive & Path_Intel_TXE
             File_Wait_and_Exit(Click_Path_Intel_TXE)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_TXE = ""
     End Sub
@@ -176,7 +176,7 @@ Partial Module Skin_Module
                 Intel_TXE_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -188,7 +188,7 @@ Partial Module Skin_Module
             Click_Path_Microsoft_TXE_HotFix = Current_Drive & Path_Microsoft_TXE_HotFix
             File_Wait_and_Exit(Click_Path_Microsoft_TXE_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Microsoft_TXE_HotFix = ""
     End Sub
@@ -201,7 +201,7 @@ Partial Module Skin_Module
                 Microsoft_TXE_Hotfix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -213,7 +213,7 @@ Partial Module Skin_Module
             Click_Path_Asmedia_SATA = Current_Drive & Path_Asmedia_SATA
             File_Wait_and_Exit(Click_Path_Asmedia_SATA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Asmedia_SATA = ""
     End Sub
@@ -226,7 +226,7 @@ Partial Module Skin_Module
                 Asmedia_SATA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -238,7 +238,7 @@ Partial Module Skin_Module
             Click_Path_Microsoft_TPM20_HotFix = Current_Drive & Path_Microsoft_TPM20_HotFix
             File_Wait_and_Exit(Click_Path_Microsoft_TPM20_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Microsoft_TPM20_HotFix = ""
     End Sub
@@ -251,7 +251,7 @@ Partial Module Skin_Module
                 Microsoft_TPM20_HotFix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -263,7 +263,7 @@ Partial Module Skin_Module
             Click_Path_Card_Reader = Current_Drive & Path_Card_Reader
             File_Wait_and_Exit(Click_Path_Card_Reader)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Card_Reader = ""
     End Sub
@@ -276,7 +276,7 @@ Partial Module Skin_Module
                 Card_Reader_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -288,7 +288,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Serial_IO = Current_Drive & Path_Intel_Serial_IO
             File_Wait_and_Exit(Click_Path_Intel_Serial_IO)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Serial_IO = ""
     End Sub
@@ -301,7 +301,7 @@ Partial Module Skin_Module
                 Intel_Serial_IO_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -313,7 +313,7 @@ Partial Module Skin_Module
             Click_Path_Intel_iRMT = Current_Drive & Path_Intel_iRMT
             File_Wait_and_Exit(Click_Path_Intel_iRMT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_iRMT = ""
     End Sub
@@ -326,7 +326,7 @@ Partial Module Skin_Module
                 Intel_iRMT_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -338,7 +338,7 @@ Partial Module Skin_Module
             Path_Manual = Current_Drive & "\" & "User Manual"
             File_Wait_and_Exit(Path_Manual)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -350,7 +350,7 @@ Partial Module Skin_Module
             MsgBox("For RD use only")
             Process.Start("WebQuery.exe")
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -362,7 +362,7 @@ Partial Module Skin_Module
             Click_Path_Asmedia_USB31 = Current_Drive & Path_Asmedia_USB31
             File_Wait_and_Exit(Click_Path_Asmedia_USB31)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Asmedia_USB31 = ""
     End Sub
@@ -375,7 +375,7 @@ Partial Module Skin_Module
                 Asmedia_USB31_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -387,7 +387,7 @@ Partial Module Skin_Module
             Click_Path_SATA_AHCI_RAID = Current_Drive & Path_SATA_AHCI_RAID
             File_Wait_and_Exit(Click_Path_SATA_AHCI_RAID)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_SATA_AHCI_RAID = ""
     End Sub
@@ -399,7 +399,7 @@ Partial Module Skin_Module
             Click_Path_2nd_COM_card = Current_Drive & Path_2nd_COM_card
             File_Wait_and_Exit(Click_Path_2nd_COM_card)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_2nd_COM_card = ""
     End Sub
@@ -412,7 +412,7 @@ Partial Module Skin_Module
                 _2nd_COM_card_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -423,7 +423,7 @@ Partial Module Skin_Module
             Click_Path_2nd_Lan_card = Current_Drive & Path_2nd_Lan_card
             File_Wait_and_Exit(Click_Path_2nd_Lan_card)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_2nd_Lan_card = ""
     End Sub
@@ -436,7 +436,7 @@ Partial Module Skin_Module
                 _2nd_Lan_card_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -447,7 +447,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Thunderbolt = Current_Drive & Path_Intel_Thunderbolt
             File_Wait_and_Exit(Click_Path_Intel_Thunderbolt)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Thunderbolt = ""
     End Sub
@@ -460,7 +460,7 @@ Partial Module Skin_Module
                 Intel_Thunderbolt_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -472,7 +472,7 @@ Partial Module Skin_Module
             Click_Path_Nvidia_Geforce = Current_Drive & Path_Nvidia_Geforce
             File_Wait_and_Exit(Click_Path_Nvidia_Geforce)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Nvidia_Geforce = ""
     End Sub
@@ -485,7 +485,7 @@ Partial Module Skin_Module
                 Nvidia_Geforce_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -496,7 +496,7 @@ Partial Module Skin_Module
             Click_Path_kill_Lan = Current_Drive & Path_kill_Lan
             File_Wait_and_Exit(Click_Path_kill_Lan)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_kill_Lan = ""
     End Sub
@@ -509,7 +509,7 @@ Partial Module Skin_Module
                 Kill_Lan_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -521,7 +521,7 @@ Partial Module Skin_Module
             Click_Path_Nvidia_VGA = Current_Drive & Path_Nvidia_VGA
             File_Wait_and_Exit(Click_Path_Nvidia_VGA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Nvidia_VGA = ""
     End Sub
@@ -534,7 +534,7 @@ Partial Module Skin_Module
                 Nvidia_VGA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -229,15 +229,15 @@ Public Class InstallWindow
     ''' Worker entry for the MSI case. Driver_Path holds "msiexec.exe" and Silent_Command holds the
     ''' /i arguments, including the package path.
     ''' </summary>
-    Private Sub BackgroundWorkerSMI_DoWork(sender As Object, e As ComponentModel.DoWorkEventArgs) Handles BackgroundWorker_msi.DoWork
+    Private Sub BackgroundWorker_msi_DoWork(sender As Object, e As ComponentModel.DoWorkEventArgs) Handles BackgroundWorker_msi.DoWork
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
-        Execute_Silent_SMICommand(Driver_Path, Silent_Command, worker, e)
+        Execute_Silent_MSICommand(Driver_Path, Silent_Command, worker, e)
     End Sub
     ''' <summary>
     ''' Starts the program directly, without cmd, so FileName must be an executable and Arguments
     ''' carries its own quoting.
     ''' </summary>
-    Sub Execute_Silent_SMICommand(ByVal Driver_Path As String, ByVal Silent_Command As String,
+    Sub Execute_Silent_MSICommand(ByVal Driver_Path As String, ByVal Silent_Command As String,
                                   ByVal worker As BackgroundWorker, ByVal e As DoWorkEventArgs)
         ' Check for cancellation at the start 
         ' to avoid unnecessary processing 
@@ -1605,16 +1605,15 @@ Public Class InstallWindow
                             If Intel_Small_Business_Advantage_CheckBox.Checked Then
                                 Label2.Text = "Intel Small Business Advantage Start Install Please Wait..."
                                 Dim Silent_Command_File As StreamReader
-                                Dim tempString As String
-                                Dim Command_Directory() As String
+                                Dim Command_Line As String
+                                Dim Command_Words() As String
                                 ' The first line of Install.bat, in the same folder as the
                                 ' configured path, names the executable. "Setup.exe -x" gives
                                 ' "Setup.exe", which is joined to that folder.
                                 Silent_Command_File = New IO.StreamReader(Current_Drive + My.Computer.FileSystem.GetParentPath(Path_Intel_Small_Business_Advantage) + "\Install.bat")
-                                tempString = ""
-                                tempString = Silent_Command_File.ReadLine
-                                Command_Directory = Split(tempString, " ")
-                                Driver_Path = Current_Drive + My.Computer.FileSystem.GetParentPath(Path_Intel_Small_Business_Advantage) + "\" + Command_Directory(0)
+                                Command_Line = Silent_Command_File.ReadLine
+                                Command_Words = Split(Command_Line, " ")
+                                Driver_Path = Current_Drive + My.Computer.FileSystem.GetParentPath(Path_Intel_Small_Business_Advantage) + "\" + Command_Words(0)
                                 Silent_Command = "-3.1 -silent"
                                 BackgroundWorker1.RunWorkerAsync()
 
@@ -2074,7 +2073,7 @@ Public Class InstallWindow
 
         Catch ex As Exception
             ' Only the exception text is shown. Nothing is rolled back.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
     End Sub

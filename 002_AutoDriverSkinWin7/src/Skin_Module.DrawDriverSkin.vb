@@ -171,7 +171,7 @@ Partial Module Skin_Module
             reader.Close()
             reader.Dispose()
         Catch ex As Exception
-            MsgBox(ex.Message.ToString())
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -306,7 +306,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             ' An exception stops the remaining assignments. Boxes already changed keep their new
             ' state, so the selection can be left partly updated.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
 
         End Try
@@ -331,7 +331,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             ' A failed launch is only reported. Nothing is retried, and the checkbox state is not
             ' changed.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This sits outside the Try, so the stored path is reset to "" whether the installer ran
         ' or threw. A later click always rebuilds the path from Current_Drive.
@@ -353,7 +353,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub
@@ -369,7 +369,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_LAN)  'Run Intelr_PROSet_27.9.exe
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' The reset runs on both success and failure.
         Click_Path_Intel_LAN = ""
@@ -386,7 +386,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub
@@ -401,7 +401,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Realtek_LAN)  'Run Realtek R8169.exe
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_LAN = ""
     End Sub
@@ -417,7 +417,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub
@@ -433,7 +433,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_AHCI)  'Run IntelIRST_Windows_7_Digital_Signature.msi
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_AHCI = ""
     End Sub
@@ -450,7 +450,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -465,7 +465,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Realtek_AHCI)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_AHCI = ""
     End Sub
@@ -478,7 +478,7 @@ Partial Module Skin_Module
                 Realtek_AHCI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -489,7 +489,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_SATA_RAID)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SATA_RAID = ""
     End Sub
@@ -506,7 +506,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub
@@ -522,7 +522,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_SATA_RAID_Uty)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SATA_RAID_Uty = ""
 
@@ -540,7 +540,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub
@@ -552,7 +552,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_VGA)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_VGA = ""
     End Sub
@@ -569,7 +569,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -580,7 +580,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Aspeed_VGA)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Aspeed_VGA = ""
     End Sub
@@ -597,7 +597,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -612,7 +612,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_USB3)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_USB3 = ""
     End Sub
@@ -630,7 +630,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -641,7 +641,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Etron_USB3)  'Run Etron_USB3_Driver_for_Windows_7.
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Etron_USB3 = ""
     End Sub
@@ -658,7 +658,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -673,7 +673,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_ME_SPS)  'Run Setup.exe
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_ME_SPS = ""
     End Sub
@@ -689,7 +689,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -716,7 +716,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Intel_ME)  'Run Setup.exe
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' The reset runs even when the reminder or the install throws.
         Click_Path_Intel_ME = ""
@@ -733,7 +733,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -749,7 +749,7 @@ Partial Module Skin_Module
             File_Wait_and_Exit(Click_Path_Marvell_RAID)  'Run Marvell RAID Installer for Win7 x86 _x64 ERP2.exe
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Marvell_RAID = ""
     End Sub
@@ -770,7 +770,7 @@ Partial Module Skin_Module
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
     End Sub

@@ -70,7 +70,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             ' On an error the remaining lines are not read, and flags set before the error stay
             ' set.
-            MsgBox(ex.Message.ToString) '將錯誤顯示出來。 
+            MsgBox(ex.Message) '將錯誤顯示出來。 
         End Try
     End Sub
     Public Sub Get_Flags()

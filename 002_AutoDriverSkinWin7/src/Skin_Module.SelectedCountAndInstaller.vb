@@ -228,7 +228,7 @@ Partial Module Skin_Module
             End If
         Catch ex As Exception
             ' Any failure, such as a missing file or a declined elevation prompt, is shown.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub

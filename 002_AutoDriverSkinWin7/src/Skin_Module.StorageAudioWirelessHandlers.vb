@@ -16,7 +16,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             ' The exception is reported and not rethrown, so the error stops at this message box
             ' and the handler returns normally.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This reset sits after End Try, so it runs whether the call succeeded or threw. The
         ' Click_Path_ field is therefore empty once the handler returns. A Return or Exit Sub
@@ -37,7 +37,7 @@ Partial Module Skin_Module
                 Mar_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -46,7 +46,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SAS_RAID = Current_Drive & Path_Intel_SAS_RAID
             Call File_Wait_and_Exit(Click_Path_Intel_SAS_RAID)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SAS_RAID = ""
     End Sub
@@ -59,7 +59,7 @@ Partial Module Skin_Module
                 Intel_SAS_RAID_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -68,7 +68,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SAS_RAID_Uty = Current_Drive & Path_Intel_SAS_RAID_Uty
             Call File_Wait_and_Exit(Click_Path_Intel_SAS_RAID_Uty)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SAS_RAID_Uty = ""
     End Sub
@@ -81,7 +81,7 @@ Partial Module Skin_Module
                 Intel_SAS_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -94,7 +94,7 @@ Partial Module Skin_Module
             Click_Path_LSI_SAS_RAID_3008 = Current_Drive & Path_LSI_SAS_RAID_3008
             Call File_Wait_and_Exit(Click_Path_LSI_SAS_RAID_3008)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_LSI_SAS_RAID_3008 = ""
     End Sub
@@ -107,7 +107,7 @@ Partial Module Skin_Module
                 LSI_SAS_RAID_3008_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -119,7 +119,7 @@ Partial Module Skin_Module
             Click_Path_LSI_SAS_RAID_2308 = Current_Drive & Path_LSI_SAS_RAID_2308
             Call File_Wait_and_Exit(Click_Path_LSI_SAS_RAID_2308)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_LSI_SAS_RAID_2308 = ""
     End Sub
@@ -132,7 +132,7 @@ Partial Module Skin_Module
                 LSI_SAS_RAID_2308_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -145,7 +145,7 @@ Partial Module Skin_Module
             Click_Path_LSI_SAS_RAID_Uty = Current_Drive & Path_LSI_SAS_RAID_Uty
             Call File_Wait_and_Exit(Click_Path_LSI_SAS_RAID_Uty)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_LSI_SAS_RAID_Uty = ""
     End Sub
@@ -158,7 +158,7 @@ Partial Module Skin_Module
                 LSI_SAS_RAID_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -167,7 +167,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Audio = Current_Drive & Path_Realtek_Audio
             Call File_Wait_and_Exit(Click_Path_Realtek_Audio)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Audio = ""
     End Sub
@@ -180,7 +180,7 @@ Partial Module Skin_Module
                 Realtek_Audio_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -190,7 +190,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Audio = Current_Drive & Path_Intel_Audio
             Call File_Wait_and_Exit(Click_Path_Intel_Audio)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Audio = ""
     End Sub
@@ -203,7 +203,7 @@ Partial Module Skin_Module
                 Intel_Audio_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -212,7 +212,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Wifi = Current_Drive & Path_Realtek_Wifi
             Call File_Wait_and_Exit(Click_Path_Realtek_Wifi)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Wifi = ""
     End Sub
@@ -225,7 +225,7 @@ Partial Module Skin_Module
                 Realtek_Wifi_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub Realtek_Blue_Tooth_Button_Click(sender As System.Object, e As System.EventArgs)
@@ -233,7 +233,7 @@ Partial Module Skin_Module
             Click_Path_Realtek_Blue_Tooth = Current_Drive & Path_RealTek_Blue_Tooth
             Call File_Wait_and_Exit(Click_Path_Realtek_Blue_Tooth)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Realtek_Blue_Tooth = ""
     End Sub
@@ -246,7 +246,7 @@ Partial Module Skin_Module
                 Realtek_Blue_Tooth_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Wifi = Current_Drive & Path_Intel_Wifi
             Call File_Wait_and_Exit(Click_Path_Intel_Wifi)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Wifi = ""
     End Sub
@@ -268,7 +268,7 @@ Partial Module Skin_Module
                 Intel_Wifi_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -277,7 +277,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Blue_Tooth = Current_Drive & Path_Intel_Blue_Tooth
             Call File_Wait_and_Exit(Click_Path_Intel_Blue_Tooth)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Blue_Tooth = ""
     End Sub
@@ -290,7 +290,7 @@ Partial Module Skin_Module
                 Intel_Blue_Tooth_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -299,7 +299,7 @@ Partial Module Skin_Module
             Click_Path_Intel_NFC = Current_Drive & Path_Intel_NFC
             Call File_Wait_and_Exit(Click_Path_Intel_NFC)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_NFC = ""
     End Sub
@@ -312,7 +312,7 @@ Partial Module Skin_Module
                 Intel_NFC_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -321,7 +321,7 @@ Partial Module Skin_Module
             Click_Path_Intel_SIO = Current_Drive & Path_Intel_SIO
             Call File_Wait_and_Exit(Click_Path_Intel_SIO)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_SIO = ""
     End Sub
@@ -334,7 +334,7 @@ Partial Module Skin_Module
                 Intel_SIO_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -343,7 +343,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Smart_Connect = Current_Drive & Path_Intel_Smart_Connect
             Call File_Wait_and_Exit(Click_Path_Intel_Smart_Connect)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Smart_Connect = ""
     End Sub
@@ -356,7 +356,7 @@ Partial Module Skin_Module
                 Intel_Smart_Connect_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -365,7 +365,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Small_Business_Advantage = Current_Drive & Path_Intel_Small_Business_Advantage
             Call File_Wait_and_Exit(Click_Path_Intel_Small_Business_Advantage)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Small_Business_Advantage = ""
     End Sub
@@ -378,7 +378,7 @@ Partial Module Skin_Module
                 Intel_Small_Business_Advantage_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -387,7 +387,7 @@ Partial Module Skin_Module
             Click_Path_MicroSoft_3D_HotFix = Current_Drive & Path_MicroSoft_3D_HotFix
             Call File_Wait_and_Exit(Click_Path_MicroSoft_3D_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_MicroSoft_3D_HotFix = ""
     End Sub
@@ -400,7 +400,7 @@ Partial Module Skin_Module
                 MicroSoft_3D_HotFix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -409,7 +409,7 @@ Partial Module Skin_Module
             Click_Path_MicroSoft_ME_HotFix = Current_Drive & Path_MicroSoft_ME_HotFix
             Call File_Wait_and_Exit(Click_Path_MicroSoft_ME_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_MicroSoft_ME_HotFix = ""
     End Sub
@@ -421,7 +421,7 @@ Partial Module Skin_Module
                 MicroSoft_ME_HotFix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -434,7 +434,7 @@ Partial Module Skin_Module
             Click_Path_USB_PowerOn_Patch = Current_Drive & Path_USB_PowerOn_Patch
             Call File_Wait_and_Exit(Click_Path_USB_PowerOn_Patch)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_USB_PowerOn_Patch = ""
     End Sub
@@ -447,7 +447,7 @@ Partial Module Skin_Module
                 GIGABYTE_USB_Patch_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -456,7 +456,7 @@ Partial Module Skin_Module
             Click_Path_NFC_Utility = Current_Drive & Path_NFC_Utility
             Call File_Wait_and_Exit(Click_Path_NFC_Utility)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_NFC_Utility = ""
     End Sub
@@ -469,7 +469,7 @@ Partial Module Skin_Module
                 NFC_Utility_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -478,7 +478,7 @@ Partial Module Skin_Module
             Click_Path_MicroSoft_DotNet = Current_Drive & Path_MicroSoft_DotNet
             Call File_Wait_and_Exit(Click_Path_MicroSoft_DotNet)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_MicroSoft_DotNet = ""
     End Sub
@@ -491,7 +491,7 @@ Partial Module Skin_Module
                 MicroSoft_DotNet_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -45,7 +45,7 @@ Partial Module Skin_Module
         Catch ex As Exception
             ' The message text alone is shown. The full path that failed is not included in the
             ' message box.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         ' This runs after the Catch, so the full path is cleared whether the launch succeeded or
         ' failed.
@@ -64,7 +64,7 @@ Partial Module Skin_Module
                 GIGABYTE_Management_UI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -75,7 +75,7 @@ Partial Module Skin_Module
             Click_Path_GIGABYTE_Management_CMD = Current_Drive + Path_GIGABYTE_Management_CMD
             File_Wait_and_Exit(Click_Path_GIGABYTE_Management_CMD)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_GIGABYTE_Management_CMD = ""
     End Sub
@@ -88,7 +88,7 @@ Partial Module Skin_Module
                 GIGABYTE_Management_CMD_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -99,7 +99,7 @@ Partial Module Skin_Module
             Click_Path_Intel_MBI = Current_Drive + Path_Intel_MBI
             File_Wait_and_Exit(Click_Path_Intel_MBI)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_MBI = ""
     End Sub
@@ -112,7 +112,7 @@ Partial Module Skin_Module
                 Intel_MBI_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -123,7 +123,7 @@ Partial Module Skin_Module
             Click_Path_Intel_TXE = Current_Drive + Path_Intel_TXE
             File_Wait_and_Exit(Click_Path_Intel_TXE)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_TXE = ""
     End Sub
@@ -136,7 +136,7 @@ Partial Module Skin_Module
                 Intel_TXE_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -147,7 +147,7 @@ Partial Module Skin_Module
             Click_Path_Microsoft_TXE_HotFix = Current_Drive + Path_Microsoft_TXE_HotFix
             File_Wait_and_Exit(Click_Path_Microsoft_TXE_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Microsoft_TXE_HotFix = ""
     End Sub
@@ -160,7 +160,7 @@ Partial Module Skin_Module
                 Microsoft_TXE_Hotfix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -171,7 +171,7 @@ Partial Module Skin_Module
             Click_Path_Asmedia_SATA = Current_Drive + Path_Asmedia_SATA
             File_Wait_and_Exit(Click_Path_Asmedia_SATA)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Asmedia_SATA = ""
     End Sub
@@ -184,7 +184,7 @@ Partial Module Skin_Module
                 Asmedia_SATA_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -195,7 +195,7 @@ Partial Module Skin_Module
             Click_Path_Microsoft_TPM20_HotFix = Current_Drive + Path_Microsoft_TPM20_HotFix
             File_Wait_and_Exit(Click_Path_Microsoft_TPM20_HotFix)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Microsoft_TPM20_HotFix = ""
     End Sub
@@ -208,7 +208,7 @@ Partial Module Skin_Module
                 Microsoft_TPM20_HotFix_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -219,7 +219,7 @@ Partial Module Skin_Module
             Click_Path_Card_Reader = Current_Drive + Path_Card_Reader
             File_Wait_and_Exit(Click_Path_Card_Reader)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Card_Reader = ""
     End Sub
@@ -232,7 +232,7 @@ Partial Module Skin_Module
                 Card_Reader_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -243,7 +243,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Serial_IO = Current_Drive + Path_Intel_Serial_IO
             File_Wait_and_Exit(Click_Path_Intel_Serial_IO)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Serial_IO = ""
     End Sub
@@ -256,7 +256,7 @@ Partial Module Skin_Module
                 Intel_Serial_IO_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -270,19 +270,19 @@ Partial Module Skin_Module
             Click_Path_Win7_USB3_Maker = Current_Drive + Path_Win7_USB3_Maker
             File_Wait_and_Exit(Click_Path_Win7_USB3_Maker)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Win7_USB3_Maker = ""
     End Sub
 #End Region
 
-#Region "irMT"
+#Region "Intel_iRMT"
     Private Sub Intel_iRMT_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             Click_Path_Intel_iRMT = Current_Drive + Path_Intel_iRMT
             File_Wait_and_Exit(Click_Path_Intel_iRMT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_iRMT = ""
     End Sub
@@ -295,7 +295,7 @@ Partial Module Skin_Module
                 Intel_iRMT_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -306,7 +306,7 @@ Partial Module Skin_Module
             Click_Path_Intel_USB31 = Current_Drive + Path_Intel_USB31
             File_Wait_and_Exit(Click_Path_Intel_USB31)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_USB31 = ""
     End Sub
@@ -319,7 +319,7 @@ Partial Module Skin_Module
                 Intel_USB31_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -330,7 +330,7 @@ Partial Module Skin_Module
             Click_Path_Asmedia_USB31 = Current_Drive + Path_Asmedia_USB31
             File_Wait_and_Exit(Click_Path_Asmedia_USB31)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Asmedia_USB31 = ""
     End Sub
@@ -343,7 +343,7 @@ Partial Module Skin_Module
                 Asmedia_USB31_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -357,7 +357,7 @@ Partial Module Skin_Module
             Click_Path_Windows_Image_Tool = Current_Drive + Path_Windows_Image_Tool
             File_Wait_and_Exit(Click_Path_Windows_Image_Tool)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Windows_Image_Tool = ""
     End Sub
@@ -372,7 +372,7 @@ Partial Module Skin_Module
             Click_Path_SATA_AHCI_RAID = Current_Drive + Path_SATA_AHCI_RAID
             File_Wait_and_Exit(Click_Path_SATA_AHCI_RAID)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_SATA_AHCI_RAID = ""
     End Sub
@@ -384,7 +384,7 @@ Partial Module Skin_Module
             Click_Path_2nd_COM_card = Current_Drive + Path_2nd_COM_card
             File_Wait_and_Exit(Click_Path_2nd_COM_card)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_2nd_COM_card = ""
     End Sub
@@ -397,7 +397,7 @@ Partial Module Skin_Module
                 _2nd_COM_card_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -408,7 +408,7 @@ Partial Module Skin_Module
             Click_Path_2nd_Lan_card = Current_Drive + Path_2nd_Lan_card
             File_Wait_and_Exit(Click_Path_2nd_Lan_card)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_2nd_Lan_card = ""
     End Sub
@@ -421,7 +421,7 @@ Partial Module Skin_Module
                 _2nd_Lan_card_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -441,7 +441,7 @@ Partial Module Skin_Module
             ' directory path as well.
             File_Wait_and_Exit(Path_Manual)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -452,7 +452,7 @@ Partial Module Skin_Module
             Click_Path_Intel_Thunderbolt = Current_Drive + Path_Intel_Thunderbolt
             File_Wait_and_Exit(Click_Path_Intel_Thunderbolt)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Intel_Thunderbolt = ""
     End Sub
@@ -465,7 +465,7 @@ Partial Module Skin_Module
                 Intel_Thunderbolt_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -476,7 +476,7 @@ Partial Module Skin_Module
             Click_Path_Nvidia_Geforce = Current_Drive + Path_Nvidia_Geforce
             File_Wait_and_Exit(Click_Path_Nvidia_Geforce)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_Nvidia_Geforce = ""
     End Sub
@@ -489,7 +489,7 @@ Partial Module Skin_Module
                 Nvidia_Geforce_CheckBox.Checked = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
@@ -503,7 +503,7 @@ Partial Module Skin_Module
             Click_Path_NIS = Current_Drive + Path_NIS
             File_Wait_and_Exit(Click_Path_NIS)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
         Click_Path_NIS = ""
     End Sub
