@@ -23,16 +23,11 @@ Public Structure SYSTEM_INFO
         Public wProcessorRevision As Short
     End Structure
     Dim OS_Driver_File_Path As String
-    Dim ItemFile_Response As DialogResult
-    Dim FullName As String = ""
-    Dim OS_Name As String
     Dim GetOSVersion As String
     Dim Scan_Line As String = ""
     Dim SkipChar As Integer
-    Dim String_Buffer As String
     Dim Platform_Name As String
     Dim Current_Drive As String = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
-    Dim TempPath, DotNetVersion As String
     Private Const PROCESSOR_ARCHITECTURE_INTEL As Integer = 0
     Private Const PROCESSOR_ARCHITECTURE_IA64 As Integer = 6
     Private Const PROCESSOR_ARCHITECTURE_AMD64 As Integer = 9
@@ -127,19 +122,14 @@ Public Structure SYSTEM_INFO
             Environment.Exit(Environment.ExitCode)
         End If
         Dim InstallConfigFile = New System.IO.StreamReader(Current_Drive & "\" & fname)
-        Dim oLines As New ArrayList
         Do
             Scan_Line = InstallConfigFile.ReadLine
-            If Not Scan_Line Is Nothing Then
-                oLines.Add(Scan_Line)
-            End If
             If Scan_Line Like "PlatformName*" Then
                 ' Skips the 13 characters of "PlatformName=" and drops the last character, so the
                 ' line needs at least 14 characters. For example, "PlatformName=ABC;" has length
                 ' 17, so SkipChar is 3 and the result is "ABC".
                 SkipChar = Scan_Line.Length - 14
-                String_Buffer = Scan_Line.Substring(13, SkipChar)
-                Platform_Name = String_Buffer
+                Platform_Name = Scan_Line.Substring(13, SkipChar)
             End If
         Loop Until Scan_Line Is Nothing
         InstallConfigFile.Close()

@@ -35,14 +35,13 @@ Partial Module Skin_Module
                 Dev_count = Dev_count + 1
             End If
         Next
-        Dim streamreader As StreamReader
-        streamreader = Load_projectitem()
-        Dim Temp_Array As New ArrayList
+        Dim reader As StreamReader
+        reader = Load_projectitem()
         ' Reading stops at end of stream or right after the line equal to OS_Name followed by
         ' "End". For example, an OS_Name of "Win10" stops after "Win10End". Every line before that
         ' terminator is matched against the patterns below.
         Do
-            Scan_Line = streamreader.ReadLine()
+            Scan_Line = reader.ReadLine()
             ' Without this exit, a list with no terminator would loop forever, since ReadLine
             ' keeps returning Nothing and Nothing never equals OS_Name + "End".
             If Scan_Line Is Nothing Then
@@ -302,6 +301,6 @@ Partial Module Skin_Module
                 AMD_Catalyst_Control_Center_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
             End If
         Loop Until Scan_Line = OS_Name + "End"
-        streamreader.Close()
+        reader.Close()
     End Sub
 End Module

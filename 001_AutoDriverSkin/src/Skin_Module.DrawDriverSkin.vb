@@ -48,8 +48,6 @@ Partial Module Skin_Module
             ' OS_Name & "End". Sections for other operating systems before that point are read
             ' too, and only the OS_Name prefix in each pattern keeps them out.
             Dim reader As StreamReader = Load_projectitem()
-            ' Every line that is not Nothing is stored, whether or not any entry matches it.
-            Dim List As New ArrayList()
             ' Reset on each call, so a redraw starts from the same origin. The values are read
             ' when each entry's controls are placed, after Change_Location has run.
             Page_X = 30
@@ -109,12 +107,8 @@ Partial Module Skin_Module
             ' underscore.
             Do
                 Scan_Line = reader.ReadLine()
-                ' ReadLine returns Nothing at end of stream, and that value is not stored. The
-                ' Like tests below treat Nothing as an empty string, so nothing matches on that
-                ' last pass.
-                If Scan_Line IsNot Nothing Then
-                    List.Add(Scan_Line)
-                End If
+                ' ReadLine returns Nothing at end of stream. The Like tests below treat Nothing as
+                ' an empty string, so nothing matches on that last pass.
                 Build_Model_Label = New Label
 
                 Build_Model_Label.Name = "Model_Label"
@@ -134,8 +128,7 @@ Partial Module Skin_Module
                     ' Example: "VersionName: 1.02" is 17 characters, so SkipChar is 4 and
                     ' Version_Name becomes "1.02". A matching line shorter than 13 characters
                     ' gives a negative length, and Substring throws, which ends the scan.
-                    String_Buffer = Scan_Line.Substring(13, SkipChar)
-                    Version_Name = String_Buffer
+                    Version_Name = Scan_Line.Substring(13, SkipChar)
                     Build_Version_Label = New Label
                     Build_Version_Label.Name = "Version_Label"
                     Build_Version_Label.Text = "Driver DVD Version: " + Version_Name
@@ -153,8 +146,7 @@ Partial Module Skin_Module
                     ' characters gives a negative length, and Substring throws, which ends the
                     ' scan.
                     SkipChar = Scan_Line.Length - 17
-                    String_Buffer = Scan_Line.Substring(17, SkipChar)
-                    Platform_Name = String_Buffer
+                    Platform_Name = Scan_Line.Substring(17, SkipChar)
                     Build_Platform_Label = New Label
                     Build_Platform_Label.Name = "ProductType_Label"
                     Build_Platform_Label.Text = "Product_Type: " + Platform_Name

@@ -11,7 +11,6 @@ Partial Module Skin_Module
     ''' module.
     ''' </summary>
     Private OS_Driver_File_Path As String
-    Private String_Buffer As String
     Private Platform_Name As String
     Private Version_Name As String
 #End Region

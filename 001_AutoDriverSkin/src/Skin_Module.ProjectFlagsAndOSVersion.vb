@@ -16,17 +16,8 @@ Partial Module Skin_Module
 
             MyReader = Load_projectitem()
 
-            Dim Scan_Line_List As New ArrayList
-
-
             Do
                 Scan_Line = MyReader.ReadLine()
-                ' ReadLine returns Nothing at end of file; only non-Nothing lines are kept in the
-                ' list.
-                If Scan_Line Is Nothing Then
-                Else
-                    Scan_Line_List.Add(Scan_Line)
-                End If
                 ' Like with no wildcards matches the whole line, so these markers must be the
                 ' entire line, with no leading or trailing text.
                 If Scan_Line Like "Win2008End" Then
@@ -82,7 +73,6 @@ Partial Module Skin_Module
             ' "Brix_Product: 1" gives " 1", which sets the flag to 0.
             If Scan_Line Like "*Brix_Product*" Then
                 SkipChar = "Brix_Product:".Length
-                Scan_Line.Substring(SkipChar)
                 If Scan_Line.Substring(SkipChar) Like "1" Then
                     Brix_Flag = 1
                 Else
@@ -91,7 +81,6 @@ Partial Module Skin_Module
             End If
             If Scan_Line Like "*ModelBP*" Then
                 SkipChar = "ModelBP:".Length
-                Scan_Line.Substring(SkipChar)
                 If Scan_Line.Substring(SkipChar) Like "1" Then
                     BP_flag = 1
                 Else
@@ -103,7 +92,6 @@ Partial Module Skin_Module
             ' or ModelBP line placed after it is never read.
             If Scan_Line Like "*OneKeyInstall*" Then
                 SkipChar = "OneKeyInstall:".Length
-                Scan_Line.Substring(SkipChar)
                 If Scan_Line.Substring(SkipChar) Like "1" Then
                     OneKeyInstall_Flag = 1
                 Else
@@ -128,7 +116,6 @@ Partial Module Skin_Module
 
         ' Loads the support flags before they are tested below.
         Collecte_Support_OS()
-        CurrentOSVersion = ""
         CurrentOSVersion = My.Computer.Info.OSFullName
 
         Select Case GetOSVersion

@@ -8,19 +8,12 @@ Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Dim OS_Driver_File_Path As String
-    Dim ItemFile_Response As DialogResult
-    Dim FullName As String = ""
-    Dim OS_Name As String
     Dim GetOSVersion As String
     Dim Scan_Line As String = ""
     Dim SkipChar As Integer
-    Dim String_Buffer As String
     Dim Platform_Name As String
     Dim Current_Drive As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
 
-    Dim TempPath As String
-
-    Dim DotNetVersion As String
     Private Const PROCESSOR_ARCHITECTURE_INTEL As Integer = 0
 
     ''' <summary>
@@ -150,22 +143,16 @@ Structure SYSTEM_INFO
             System.Environment.Exit(System.Environment.ExitCode)
         End If
         Dim srReader As New System.IO.StreamReader(Current_Drive + "\" + ItemFile_Name)
-        Dim ReadLine_Array As New ArrayList()
 
         Do
             Scan_Line = srReader.ReadLine()
-
-            If Scan_Line IsNot Nothing Then
-                ReadLine_Array.Add(Scan_Line)
-            End If
             If Scan_Line Like "PlatformName*" Then
                 ' "PlatformName" plus one separator is 13 characters, so the value starts at index
                 ' 13 and the last character is dropped. For example, a 20-character line gives the
                 ' 6 characters at indexes 13 to 18. The line must be at least 14 characters long,
                 ' or Substring throws.
                 SkipChar = (Scan_Line.Length() - 14)
-                String_Buffer = Scan_Line.Substring(13, SkipChar)
-                Platform_Name = String_Buffer
+                Platform_Name = Scan_Line.Substring(13, SkipChar)
             End If
 
         Loop Until Scan_Line Is Nothing

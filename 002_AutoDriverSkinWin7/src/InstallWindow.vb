@@ -86,9 +86,9 @@ Public Class InstallWindow
 
         ' Late-bound WMI call through GetObject, which needs Option Strict Off.
         With GetObject("winmgmts:")
-            Dim process As Object = .ExecQuery(Query)
+            Dim queryResults As Object = .ExecQuery(Query)
             ' The collection count is converted to Boolean, so any match at all reads as True.
-            Return process.Count
+            Return queryResults.Count
         End With
 
     End Function
@@ -528,14 +528,14 @@ Public Class InstallWindow
                         End If
                     End If
                 Case 34
-                    If GIGABYTE_Management_UI_Exist Like "1" Then
-                        If GIGABYTE_Management_UI_CheckBox.Checked Then
+                    If NORRANO_Management_UI_Exist Like "1" Then
+                        If NORRANO_Management_UI_CheckBox.Checked Then
                             TaskItem = TaskItem & ",34"
                         End If
                     End If
                 Case 35
-                    If GIGABYTE_Management_CMD_Exist Like "1" Then
-                        If GIGABYTE_Management_CMD_CheckBox.Checked Then
+                    If NORRANO_Management_CMD_Exist Like "1" Then
+                        If NORRANO_Management_CMD_CheckBox.Checked Then
                             TaskItem = TaskItem & ",35"
                         End If
                     End If
@@ -594,8 +594,8 @@ Public Class InstallWindow
                         End If
                     End If
                 Case 45
-                    If GIGABYTE_USB_PowerOn_Patch_Exist Like "1" Then
-                        If GIGABYTE_USB_Patch_CheckBox.Checked Then
+                    If NORRANO_USB_PowerOn_Patch_Exist Like "1" Then
+                        If NORRANO_USB_Patch_CheckBox.Checked Then
                             TaskItem = TaskItem & ",45"
                         End If
                     End If
@@ -685,9 +685,7 @@ Public Class InstallWindow
             Dim elementValue As String
             For Each elementValue In TaskItemArray
 
-                Dim str As String = elementValue
-
-                Select Case str
+                Select Case elementValue
 
                     Case "0"
                         If SetOSVersion Like "*Win7*" Then
@@ -935,17 +933,17 @@ Public Class InstallWindow
 
 
                     Case "34"
-                        If GIGABYTE_Management_UI_Exist Like "1" Then
+                        If NORRANO_Management_UI_Exist Like "1" Then
 
-                            GIGABYTE_Management_UI_CheckBox.Checked = True
+                            NORRANO_Management_UI_CheckBox.Checked = True
 
                         End If
 
 
                     Case "35"
-                        If GIGABYTE_Management_CMD_Exist Like "1" Then
+                        If NORRANO_Management_CMD_Exist Like "1" Then
 
-                            GIGABYTE_Management_CMD_CheckBox.Checked = True
+                            NORRANO_Management_CMD_CheckBox.Checked = True
 
                         End If
 
@@ -1023,9 +1021,9 @@ Public Class InstallWindow
 
 
                     Case "45"
-                        If GIGABYTE_USB_PowerOn_Patch_Exist Like "1" Then
+                        If NORRANO_USB_PowerOn_Patch_Exist Like "1" Then
 
-                            GIGABYTE_USB_Patch_CheckBox.Checked = True
+                            NORRANO_USB_Patch_CheckBox.Checked = True
 
                         End If
 
@@ -1645,8 +1643,8 @@ Public Class InstallWindow
                         End If
 
                     Case 32
-                        If GIGABYTE_Management_UI_Exist Like "1" Then
-                            If GIGABYTE_Management_UI_CheckBox.Checked Then
+                        If NORRANO_Management_UI_Exist Like "1" Then
+                            If NORRANO_Management_UI_CheckBox.Checked Then
                                 Label2.Text = "Management UI Start Install Please Wait..."
 
                                 ProgressBar1.PerformStep()
@@ -1654,8 +1652,8 @@ Public Class InstallWindow
                         End If
 
                     Case 33
-                        If GIGABYTE_Management_CMD_Exist Like "1" Then
-                            If GIGABYTE_Management_CMD_CheckBox.Checked Then
+                        If NORRANO_Management_CMD_Exist Like "1" Then
+                            If NORRANO_Management_CMD_CheckBox.Checked Then
                                 Label2.Text = "Management CMD Start Install Please Wait..."
 
                                 ProgressBar1.PerformStep()
@@ -1890,8 +1888,8 @@ Public Class InstallWindow
                             End If
                         End If
                     Case 45
-                        If GIGABYTE_USB_PowerOn_Patch_Exist Like "1" Then
-                            If GIGABYTE_USB_Patch_CheckBox.Checked Then
+                        If NORRANO_USB_PowerOn_Patch_Exist Like "1" Then
+                            If NORRANO_USB_Patch_CheckBox.Checked Then
                                 Label2.Text = "USB Power-On Patch Start Install Please Wait..."
 
                                 ProgressBar1.PerformStep()

@@ -13,8 +13,7 @@ Partial Module Skin_Module
         Dim Class_Dev As New ManagementClass("Win32_PnPEntity")
         Dim col As ManagementObjectCollection = Class_Dev.GetInstances
         Dim data As ManagementObject
-        Dim al As ArrayList
-        Dim fs2 As StreamReader
+        Dim reader As StreamReader
         ' Every Plug and Play entity is visited. Only IDs of the three shapes below are kept, and
         ' their order in DeviceList follows the order in which WMI returns them.
         For Each data In col
@@ -40,13 +39,12 @@ Partial Module Skin_Module
 
         ' The list is read with ReadLine from the stream's current position. Every line before the
         ' stop line takes part in matching.
-        fs2 = Load_projectitem()
-        al = New ArrayList()
+        reader = Load_projectitem()
         ' The loop ends at end of stream, or after the line that is exactly OS_Name followed by
         ' "End". That stop line is still tested against the branches before the loop exits. No
         ' line after it is read.
         Do
-            Scan_Line = fs2.ReadLine
+            Scan_Line = reader.ReadLine
             If Scan_Line IsNot Nothing Then
                 If Scan_Line Like "*Intel Chipset*" And Scan_Line Like "*VIDDID*" Then
                     ' SkipChar is the length of the label that starts the line. For example,
@@ -167,7 +165,7 @@ Partial Module Skin_Module
                     MicroSoft_ME_HotFix_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*USB Power-On Patch*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "USB Power-On Patch VIDDID:".Length
-                    GIGABYTE_USB_PowerOn_Patch_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                    NORRANO_USB_PowerOn_Patch_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*NFC Utility*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "NFC Utility VIDDID:".Length
                     NFC_Utility_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -176,10 +174,10 @@ Partial Module Skin_Module
                     MicroSoft_DotNet_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Management Utility -UI*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Management Utility -UI VIDDID:".Length
-                    GIGABYTE_Management_UI_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                    NORRANO_Management_UI_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Management Utility -cmd*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Management Utility -cmd VIDDID:".Length
-                    GIGABYTE_Management_CMD_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
+                    NORRANO_Management_CMD_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
                 ElseIf Scan_Line Like "*Intel MBI*" And Scan_Line Like "*VIDDID*" Then
                     SkipChar = "Intel MBI VIDDID:".Length
                     Intel_MBI_Exist = Set_VID_DID_Flag(Scan_Line, SkipChar)
@@ -239,7 +237,7 @@ Partial Module Skin_Module
                 End If
             End If
         Loop Until Scan_Line Is Nothing OrElse Scan_Line = OS_Name + "End"
-        fs2.Close()
+        reader.Close()
     End Sub
 
 End Module

@@ -90,8 +90,7 @@ Partial Module Skin_Module
                 ' Len(Version_Name).
                 If Scan_Line Like "VersionName*" Then
                     SkipChar = Scan_Line.Length - Len("VersionName: ")
-                    String_Buffer = Scan_Line.Substring(13, SkipChar)
-                    Version_Name = String_Buffer
+                    Version_Name = Scan_Line.Substring(13, SkipChar)
                     Build_Version_Label.Name = "Version_Label"
                     Build_Version_Label.Text = "Driver DVD Version: " + Version_Name
                     Build_Version_Label.Font = New System.Drawing.Font("Arial", 10)
@@ -102,8 +101,7 @@ Partial Module Skin_Module
                 End If
                 If Scan_Line Like "ProductType*" Then
                     SkipChar = Scan_Line.Length - 17
-                    String_Buffer = Scan_Line.Substring(17, SkipChar)
-                    Platform_Name = String_Buffer
+                    Platform_Name = Scan_Line.Substring(17, SkipChar)
                     Build_Platform_Label.Name = "ProductType_Label"
                     Build_Platform_Label.Text = "Product_Type: " + Platform_Name
                     Build_Platform_Label.Font = New System.Drawing.Font("Arial", 10)
@@ -145,11 +143,11 @@ Partial Module Skin_Module
                 Draw_Driver_Item(OS_Name, Intel_Small_Business_Advantage_Exist, "Intel Small Business Advantage", "Intel SBA", Path_Intel_Small_Business_Advantage, Build_Intel_Small_Business_Advantage_Label, Build_Intel_Small_Business_Advantage_Button, AddressOf Intel_Small_Business_Advantage_Button_Click, Intel_Small_Business_Advantage_CheckBox, AddressOf Intel_Small_Business_Advantage_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, MicroSoft_3D_HotFix_Exist, "MicroSoft 3D Hot Fix", "MicroSoft 3D Hot Fix", Path_MicroSoft_3D_HotFix, Build_MicroSoft_3D_HotFix_Label, Build_MicroSoft_3D_HotFix_Button, AddressOf MicroSoft_3D_HotFix_Button_Click, MicroSoft_3D_HotFix_CheckBox, AddressOf MicroSoft_3D_HotFix_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, MicroSoft_ME_HotFix_Exist, "Microsoft ME Hotfix", "MicroSoft ME Hot Fix", Path_MicroSoft_ME_HotFix, Build_MicroSoft_ME_HotFix_Label, Build_MicroSoft_ME_HotFix_Button, AddressOf MicroSoft_ME_HotFix_Button_Click, MicroSoft_ME_HotFix_CheckBox, AddressOf MicroSoft_ME_HotFix_CheckBox_Click)
-                Draw_Driver_Item(OS_Name, GIGABYTE_USB_PowerOn_Patch_Exist, "USB Power-On Patch", "USB Power-On Patch", Path_USB_PowerOn_Patch, Build_GIGABYTE_USB_Patch_Label, Build_GIGABYTE_USB_Patch_Button, AddressOf NORRANO_USB_PowerOn_Patch_Button_Click)
+                Draw_Driver_Item(OS_Name, NORRANO_USB_PowerOn_Patch_Exist, "USB Power-On Patch", "USB Power-On Patch", Path_USB_PowerOn_Patch, Build_NORRANO_USB_Patch_Label, Build_NORRANO_USB_Patch_Button, AddressOf NORRANO_USB_PowerOn_Patch_Button_Click)
                 Draw_Driver_Item(OS_Name, NFC_Utility_Exist, "NFC Utility", "NFC Utility", Path_NFC_Utility, Build_NFC_Utility_Label, Build_NFC_Utility_Button, AddressOf NFC_Utility_Button_Click, NFC_Utility_CheckBox, AddressOf NFC_Utility_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, MicroSoft_DotNet_Exist, "Microsoft .NET Framework", "Microsoft .Net Framework", Path_MicroSoft_DotNet, Build_MicroSoft_DotNet_Label, Build_MicroSoft_DotNet_Button, AddressOf Microsoft_DotNet_Button_Click, MicroSoft_DotNet_CheckBox, AddressOf Microsoft_DotNet_CheckBox_Click)
-                Draw_Driver_Item(OS_Name, GIGABYTE_Management_UI_Exist, "Management Utility -UI", "Management Utility - UI", Path_GIGABYTE_Management_UI, Build_GIGABYTE_Management_UI_Label, Build_GIGABYTE_Management_UI_Button, AddressOf NORRANO_Management_UI_Button_Click)
-                Draw_Driver_Item(OS_Name, GIGABYTE_Management_CMD_Exist, "Management Utility -cmd", "Management Utility - cmd", Path_GIGABYTE_Management_CMD, Build_GIGABYTE_Management_CMD_Label, Build_GIGABYTE_Management_CMD_Button, AddressOf NORRANO_Management_CMD_Button_Click)
+                Draw_Driver_Item(OS_Name, NORRANO_Management_UI_Exist, "Management Utility -UI", "Management Utility - UI", Path_NORRANO_Management_UI, Build_NORRANO_Management_UI_Label, Build_NORRANO_Management_UI_Button, AddressOf NORRANO_Management_UI_Button_Click)
+                Draw_Driver_Item(OS_Name, NORRANO_Management_CMD_Exist, "Management Utility -cmd", "Management Utility - cmd", Path_NORRANO_Management_CMD, Build_NORRANO_Management_CMD_Label, Build_NORRANO_Management_CMD_Button, AddressOf NORRANO_Management_CMD_Button_Click)
                 Draw_Driver_Item(OS_Name, Intel_MBI_Exist, "Intel MBI", "Intel MBI", Path_Intel_MBI, Build_Intel_MBI_Label, Build_Intel_MBI_Button, AddressOf Intel_MBI_Button_Click, Intel_MBI_CheckBox, AddressOf Intel_MBI_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, Intel_TXE_Exist, "Intel TXE", "Intel TXE", Path_Intel_TXE, Build_Intel_TXE_Label, Build_Intel_TXE_Button, AddressOf Intel_TXE_Button_Click, Intel_TXE_CheckBox, AddressOf Intel_TXE_CheckBox_Click)
                 Draw_Driver_Item(OS_Name, Microsoft_TXE_HotFix_Exist, "Microsoft TXE Hot Fix", "MicroSoft TXE Hot Fix", Path_Microsoft_TXE_HotFix, Build_Microsoft_TXE_Hotfix_Label, Build_Microsoft_TXE_Hotfix_Button, AddressOf Microsoft_TXE_Hotfix_Button_Click, Microsoft_TXE_Hotfix_CheckBox, AddressOf Microsoft_TXE_Hotfix_CheckBox_Click)

@@ -80,11 +80,11 @@ Partial Module Skin_Module
     Public Intel_Small_Business_Advantage_Exist As Integer = 0
     Public MicroSoft_3D_HotFix_Exist As Integer = 0
     Public MicroSoft_ME_HotFix_Exist As Integer = 0
-    Public GIGABYTE_USB_PowerOn_Patch_Exist As Integer = 0
+    Public NORRANO_USB_PowerOn_Patch_Exist As Integer = 0
     Public NFC_Utility_Exist As Integer = 0
     Public MicroSoft_DotNet_Exist As Integer = 0
-    Public GIGABYTE_Management_UI_Exist As Integer = 0
-    Public GIGABYTE_Management_CMD_Exist As Integer = 0
+    Public NORRANO_Management_UI_Exist As Integer = 0
+    Public NORRANO_Management_CMD_Exist As Integer = 0
     Public Intel_MBI_Exist As Integer = 0
     Public Intel_TXE_Exist As Integer = 0
     Public Microsoft_TXE_HotFix_Exist As Integer = 0
@@ -279,29 +279,29 @@ Partial Module Skin_Module
     Dim Build_MicroSoft_ME_HotFix_Label As New Label
     Dim Build_MicroSoft_ME_HotFix_Button As New Label
     Dim Build_MicroSoft_ME_HotFix_TextBox As New Label
-    Dim Build_GIGABYTE_USB_Patch_Label As New Label
-    Dim Build_GIGABYTE_USB_Patch_Button As New Label
-    Dim Build_GIGABYTE_USB_Patch_TextBox As New Label
+    Dim Build_NORRANO_USB_Patch_Label As New Label
+    Dim Build_NORRANO_USB_Patch_Button As New Label
+    Dim Build_NORRANO_USB_Patch_TextBox As New Label
     Dim Build_NFC_Utility_Label As New Label
     Dim Build_NFC_Utility_Button As New Label
     Dim Build_NFC_Utility_TextBox As New Label
     Dim Build_MicroSoft_DotNet_Label As New Label
     Dim Build_MicroSoft_DotNet_Button As New Label
     Dim Build_MicroSoft_DotNet_TextBox As New Label
-    Dim Build_GIGABYTE_Management_UI_Label As New Label
-    Dim Build_GIGABYTE_Management_UI_Button As New Label
-    Dim Build_GIGABYTE_Management_UI_TextBox As New Label
-    Dim Build_GIGABYTE_Management_CMD_Label As New Label
-    Dim Build_GIGABYTE_Management_CMD_Button As New Label
-    Dim Build_GIGABYTE_Management_CMD_TextBox As New Label
+    Dim Build_NORRANO_Management_UI_Label As New Label
+    Dim Build_NORRANO_Management_UI_Button As New Label
+    Dim Build_NORRANO_Management_UI_TextBox As New Label
+    Dim Build_NORRANO_Management_CMD_Label As New Label
+    Dim Build_NORRANO_Management_CMD_Button As New Label
+    Dim Build_NORRANO_Management_CMD_TextBox As New Label
 
     Public MicroSoft_3D_HotFix_CheckBox As New System.Windows.Forms.CheckBox
     Public MicroSoft_ME_HotFix_CheckBox As New System.Windows.Forms.CheckBox
-    Public GIGABYTE_USB_Patch_CheckBox As New System.Windows.Forms.CheckBox
+    Public NORRANO_USB_Patch_CheckBox As New System.Windows.Forms.CheckBox
     Public NFC_Utility_CheckBox As New System.Windows.Forms.CheckBox
     Public MicroSoft_DotNet_CheckBox As New System.Windows.Forms.CheckBox
-    Public GIGABYTE_Management_UI_CheckBox As New System.Windows.Forms.CheckBox
-    Public GIGABYTE_Management_CMD_CheckBox As New System.Windows.Forms.CheckBox
+    Public NORRANO_Management_UI_CheckBox As New System.Windows.Forms.CheckBox
+    Public NORRANO_Management_CMD_CheckBox As New System.Windows.Forms.CheckBox
 
     Dim Build_Intel_MBI_Label As New Label
     Dim Build_Intel_MBI_Button As New Label

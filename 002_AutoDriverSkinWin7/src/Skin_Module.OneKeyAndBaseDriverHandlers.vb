@@ -153,8 +153,8 @@ Partial Module Skin_Module
                     MicroSoft_ME_HotFix_CheckBox.Checked = True
                 End If
 
-                If GIGABYTE_USB_PowerOn_Patch_Exist <> 0 Then
-                    GIGABYTE_USB_Patch_CheckBox.Checked = True
+                If NORRANO_USB_PowerOn_Patch_Exist <> 0 Then
+                    NORRANO_USB_Patch_CheckBox.Checked = True
                 End If
 
                 If NFC_Utility_Exist <> 0 Then
@@ -165,12 +165,12 @@ Partial Module Skin_Module
                     MicroSoft_DotNet_CheckBox.Checked = True
                 End If
 
-                If GIGABYTE_Management_UI_Exist <> 0 Then
-                    GIGABYTE_Management_UI_CheckBox.Checked = True
+                If NORRANO_Management_UI_Exist <> 0 Then
+                    NORRANO_Management_UI_CheckBox.Checked = True
                 End If
 
-                If GIGABYTE_Management_CMD_Exist <> 0 Then
-                    GIGABYTE_Management_CMD_CheckBox.Checked = True
+                If NORRANO_Management_CMD_Exist <> 0 Then
+                    NORRANO_Management_CMD_CheckBox.Checked = True
                 End If
 
 
@@ -281,11 +281,11 @@ Partial Module Skin_Module
                 Intel_Small_Business_Advantage_CheckBox.Checked = False
                 MicroSoft_3D_HotFix_CheckBox.Checked = False
                 MicroSoft_ME_HotFix_CheckBox.Checked = False
-                GIGABYTE_USB_Patch_CheckBox.Checked = False
+                NORRANO_USB_Patch_CheckBox.Checked = False
                 NFC_Utility_CheckBox.Checked = False
                 MicroSoft_DotNet_CheckBox.Checked = False
-                GIGABYTE_Management_UI_CheckBox.Checked = False
-                GIGABYTE_Management_CMD_CheckBox.Checked = False
+                NORRANO_Management_UI_CheckBox.Checked = False
+                NORRANO_Management_CMD_CheckBox.Checked = False
                 Intel_MBI_CheckBox.Checked = False
                 Intel_TXE_CheckBox.Checked = False
                 Microsoft_TXE_Hotfix_CheckBox.Checked = False

@@ -28,14 +28,10 @@ Partial Module Skin_Module
     End Function
     Public Sub Collecte_Support_OS()
         Try
-            Dim TmpLoadInfos As System.IO.StreamReader
-            TmpLoadInfos = Load_projectitem()
-            Dim al As System.Collections.ArrayList = New System.Collections.ArrayList
+            Dim MyReader As System.IO.StreamReader
+            MyReader = Load_projectitem()
             Do
-                Scan_Line = TmpLoadInfos.ReadLine()
-                If Scan_Line IsNot Nothing Then
-                    al.Add(Scan_Line)
-                End If
+                Scan_Line = MyReader.ReadLine()
 
 
                 ' Like with no wildcard characters compares the whole line, so a line with extra
@@ -66,7 +62,7 @@ Partial Module Skin_Module
                 End If
 
             Loop Until Scan_Line = "Collecte_OS_End" OrElse Scan_Line Is Nothing
-            TmpLoadInfos.Close()
+            MyReader.Close()
         Catch ex As Exception
             ' On an error the remaining lines are not read, and flags set before the error stay
             ' set.
@@ -76,11 +72,11 @@ Partial Module Skin_Module
     Public Sub Get_Flags()
         Dim Break_Flag As Integer
         Break_Flag = 0
-        Dim TmpLoadInfos As System.IO.StreamReader
-        TmpLoadInfos = Load_projectitem()
+        Dim MyReader As System.IO.StreamReader
+        MyReader = Load_projectitem()
 
         Do
-            Scan_Line = TmpLoadInfos.ReadLine()
+            Scan_Line = MyReader.ReadLine()
 
             'get Brix_Flag
             If Scan_Line Like "*Brix_Product*" Then
@@ -88,7 +84,6 @@ Partial Module Skin_Module
                 ' Any other remainder clears it. The key must begin the line for this offset to
                 ' land after the colon.
                 SkipChar = "Brix_Product:".Length
-                Scan_Line.Substring(SkipChar)
                 If Scan_Line.Substring(SkipChar) Like "1" Then
                     Brix_Flag = 1
                 Else
@@ -99,7 +94,6 @@ Partial Module Skin_Module
             If Scan_Line Like "*ModelBP*" Then
                 ' "ModelBP:".Length is 8, so "ModelBP:1" leaves "1".
                 SkipChar = "ModelBP:".Length
-                Scan_Line.Substring(SkipChar)
                 If Scan_Line.Substring(SkipChar) Like "1" Then
                     BP_flag = 1
                 Else
@@ -111,7 +105,6 @@ Partial Module Skin_Module
             If Scan_Line Like "*OneKeyInstall*" Then
                 ' "OneKeyInstall:".Length is 14, so "OneKeyInstall:1" leaves "1".
                 SkipChar = "OneKeyInstall:".Length
-                Scan_Line.Substring(SkipChar)
                 If Scan_Line.Substring(SkipChar) Like "1" Then
                     OneKeyInstall_Flag = 1
                 Else
@@ -122,7 +115,7 @@ Partial Module Skin_Module
                 Break_Flag = 1
             End If
         Loop Until Break_Flag = 1 OrElse Scan_Line Is Nothing
-        TmpLoadInfos.Close()
+        MyReader.Close()
     End Sub
 
     ' Function:Install_All_drivers
@@ -140,7 +133,6 @@ Partial Module Skin_Module
 
         ' Get OS Full Name
         OSFullName = My.Computer.Info.OSFullName
-        OSVersion = ""
         ' GetOSVersion is compared as a "major.minor" text such as "6.1". Any other value matches
         ' no case, shows no message and draws no skin.
         OSVersion = GetOSVersion

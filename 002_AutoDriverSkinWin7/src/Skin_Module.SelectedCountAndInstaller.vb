@@ -107,17 +107,17 @@ Partial Module Skin_Module
         If MicroSoft_ME_HotFix_CheckBox.Checked = True Then
             If MicroSoft_ME_HotFix_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
-        If GIGABYTE_USB_Patch_CheckBox.Checked = True Then
-            If GIGABYTE_USB_PowerOn_Patch_Exist Like "1" Then CheckedCount = CheckedCount + 1
+        If NORRANO_USB_Patch_CheckBox.Checked = True Then
+            If NORRANO_USB_PowerOn_Patch_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If NFC_Utility_CheckBox.Checked = True Then
             If NFC_Utility_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
-        If GIGABYTE_Management_UI_CheckBox.Checked = True Then
-            If GIGABYTE_Management_UI_Exist Like "1" Then CheckedCount = CheckedCount + 1
+        If NORRANO_Management_UI_CheckBox.Checked = True Then
+            If NORRANO_Management_UI_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
-        If GIGABYTE_Management_CMD_CheckBox.Checked = True Then
-            If GIGABYTE_Management_CMD_Exist Like "1" Then CheckedCount = CheckedCount + 1
+        If NORRANO_Management_CMD_CheckBox.Checked = True Then
+            If NORRANO_Management_CMD_Exist Like "1" Then CheckedCount = CheckedCount + 1
         End If
         If MicroSoft_DotNet_CheckBox.Checked = True Then
             If MicroSoft_DotNet_Exist Like "1" Then CheckedCount = CheckedCount + 1

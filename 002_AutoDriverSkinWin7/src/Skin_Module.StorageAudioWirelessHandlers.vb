@@ -441,10 +441,10 @@ Partial Module Skin_Module
 
     Private Sub NORRANO_USB_Patch_CheckBox_Click(sender As System.Object, e As System.EventArgs)
         Try
-            If GIGABYTE_USB_Patch_CheckBox.Checked = True Then
-                GIGABYTE_USB_Patch_CheckBox.Checked = True
+            If NORRANO_USB_Patch_CheckBox.Checked = True Then
+                NORRANO_USB_Patch_CheckBox.Checked = True
             Else
-                GIGABYTE_USB_Patch_CheckBox.Checked = False
+                NORRANO_USB_Patch_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

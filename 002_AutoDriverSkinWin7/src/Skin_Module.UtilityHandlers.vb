@@ -4,29 +4,6 @@ Imports System.Security.Permissions
 
 Partial Module Skin_Module
 
-#Region "Parameter Define"
-    '------ Initial Button Variables ------
-    '------ Define Current_Drive ------
-    ''' <summary>
-    ''' Public Path_ values are set outside this module and hold paths relative to the disc root.
-    ''' Each private Click_Path_ holds the joined full path only while its click is handled, then
-    ''' goes back to an empty string.
-    ''' </summary>
-    Public Path_NORRANO_Management_UI As String
-    Dim Click_Path_NORRANO_Management_UI As String
-    Public Path_NORRANO_Management_CMD As String
-    Dim Click_Path_NORRANO_Management_CMD As String
-#End Region
-
-#Region "CheckBox"
-    ''' <summary>
-    ''' These are Nothing until assigned outside this module. Reading Checked before then throws,
-    ''' and the handlers below catch that and show it in a message box.
-    ''' </summary>
-    Public NORRANO_Management_UI_CheckBox As CheckBox
-    Public NORRANO_Management_CMD_CheckBox As CheckBox
-#End Region
-
 #Region "NORRANO_Management_UI_CheckBox"
     ''' <summary>
     ''' This has no Handles clause, so it runs only if it is attached with AddHandler. The same
@@ -37,11 +14,11 @@ Partial Module Skin_Module
             ' Current_Drive and the path are joined with no separator, so each Path_ value must
             ' start with a backslash; "D:" + "\User Manual" gives "D:\User Manual". If the path
             ' was never set, VB treats Nothing as an empty string and only the drive is passed.
-            Click_Path_GIGABYTE_Management_UI = Current_Drive + Path_GIGABYTE_Management_UI
+            Click_Path_NORRANO_Management_UI = Current_Drive + Path_NORRANO_Management_UI
             ' This runs on the UI thread, so the menu handles no other click until the call
             ' returns. Any exception it throws is shown in a message box rather than ending the
             ' program.
-            File_Wait_and_Exit(Click_Path_GIGABYTE_Management_UI)
+            File_Wait_and_Exit(Click_Path_NORRANO_Management_UI)
         Catch ex As Exception
             ' The message text alone is shown. The full path that failed is not included in the
             ' message box.
@@ -49,7 +26,7 @@ Partial Module Skin_Module
         End Try
         ' This runs after the Catch, so the full path is cleared whether the launch succeeded or
         ' failed.
-        Click_Path_GIGABYTE_Management_UI = ""
+        Click_Path_NORRANO_Management_UI = ""
     End Sub
 
     ''' <summary>
@@ -58,10 +35,10 @@ Partial Module Skin_Module
     ''' </summary>
     Private Sub NORRANO_Management_UI_CheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            If GIGABYTE_Management_UI_CheckBox.Checked Then
-                GIGABYTE_Management_UI_CheckBox.Checked = True
+            If NORRANO_Management_UI_CheckBox.Checked Then
+                NORRANO_Management_UI_CheckBox.Checked = True
             Else
-                GIGABYTE_Management_UI_CheckBox.Checked = False
+                NORRANO_Management_UI_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -72,20 +49,20 @@ Partial Module Skin_Module
 #Region "NORRANO_Management_CMD_CheckBox"
     Private Sub NORRANO_Management_CMD_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Click_Path_GIGABYTE_Management_CMD = Current_Drive + Path_GIGABYTE_Management_CMD
-            File_Wait_and_Exit(Click_Path_GIGABYTE_Management_CMD)
+            Click_Path_NORRANO_Management_CMD = Current_Drive + Path_NORRANO_Management_CMD
+            File_Wait_and_Exit(Click_Path_NORRANO_Management_CMD)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        Click_Path_GIGABYTE_Management_CMD = ""
+        Click_Path_NORRANO_Management_CMD = ""
     End Sub
 
     Private Sub NORRANO_Management_CMD_CheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            If GIGABYTE_Management_CMD_CheckBox.Checked Then
-                GIGABYTE_Management_CMD_CheckBox.Checked = True
+            If NORRANO_Management_CMD_CheckBox.Checked Then
+                NORRANO_Management_CMD_CheckBox.Checked = True
             Else
-                GIGABYTE_Management_CMD_CheckBox.Checked = False
+                NORRANO_Management_CMD_CheckBox.Checked = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

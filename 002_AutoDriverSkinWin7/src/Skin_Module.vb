@@ -8,7 +8,6 @@ Partial Module Skin_Module
     Private Page_X As Integer
     Private Page_Y As Integer
     Private SkipChar As Integer
-    Private String_Buffer As String
     Private Platform_Name As String
     Private Version_Name As String
 
@@ -100,10 +99,10 @@ Partial Module Skin_Module
     Public Path_MicroSoft_DotNet As String
     Private Click_Path_MicroSoft_DotNet As String
 
-    Public Path_GIGABYTE_Management_UI As String
-    Private Click_Path_GIGABYTE_Management_UI As String
-    Public Path_GIGABYTE_Management_CMD As String
-    Private Click_Path_GIGABYTE_Management_CMD As String
+    Public Path_NORRANO_Management_UI As String
+    Private Click_Path_NORRANO_Management_UI As String
+    Public Path_NORRANO_Management_CMD As String
+    Private Click_Path_NORRANO_Management_CMD As String
 
     Public Path_Intel_MBI As String
     Private Click_Path_Intel_MBI As String
