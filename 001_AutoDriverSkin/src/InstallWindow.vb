@@ -2120,8 +2120,6 @@ Public Class InstallWindow
         ' One_Key_Install_Button_Click, so the file deleted is the one that was copied.
         If My.Computer.FileSystem.DirectoryExists(WinDir64) Then
             System_Dir = WinDir64
-        Else
-            System_Dir = System_Dir
         End If
         file_status = My.Computer.FileSystem.FileExists(System_Dir + "\ProStartSu.exe")
         If file_status = True Then

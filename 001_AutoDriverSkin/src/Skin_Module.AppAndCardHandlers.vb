@@ -1,13 +1,5 @@
 Partial Module Skin_Module
-    ''' <summary>
-    ''' Public so code outside the module can set it. It is read only when the button is clicked, so
-    ''' a new value takes effect on the next click.
-    ''' </summary>
     Public Path_LED_app As String
-    ''' <summary>
-    ''' A module-level Dim is Private to the module. It keeps its value between calls, but the
-    ''' handler resets it to "" after each click.
-    ''' </summary>
     Dim Click_Path_LED_app As String
     ''' <summary>
     ''' This is the pattern every launch button in this module follows. It builds the full path from

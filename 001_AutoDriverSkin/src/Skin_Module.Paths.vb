@@ -5,11 +5,6 @@ Partial Module Skin_Module
 #Region "Variables"
 
 #Region "Global variable"
-    ''' <summary>
-    ''' Module fields exist once for the whole program, so every partial file of Skin_Module reads
-    ''' and writes the same values. Private fields here can only be reached from code inside this
-    ''' module.
-    ''' </summary>
     Private OS_Driver_File_Path As String
     Private Platform_Name As String
     Private Version_Name As String

@@ -6,24 +6,10 @@ Imports System.Windows.Forms.VisualStyles
 Imports System.Reflection
 Imports System.Runtime.InteropServices.Marshal
 Partial Module Skin_Module
-    ''' <summary>
-    ''' This starts empty and is Public, so any code may set it. Code that reads it before detection
-    ''' has run sees the empty string.
-    ''' </summary>
     Public SetOSVersion As String = ""
-    ''' <summary>
-    ''' This is private, starts at 0, and is shared by all code in the module.
-    ''' </summary>
     Dim Driver_Count As Integer = 0
-    ''' <summary>
-    ''' This is Public and starts at 0, so its value can be changed from outside the module.
-    ''' </summary>
     Public BP_flag As Integer = 0
 
-    ''' <summary>
-    ''' This is private and starts empty. It is held at module level, so its last value remains
-    ''' after the code that wrote it returns.
-    ''' </summary>
     Dim Scan_Line As String = ""
     ''' <summary>
     ''' These Support_ fields, one per Windows edition and bitness, are private to the module and
@@ -50,21 +36,9 @@ Partial Module Skin_Module
     ''' touched, and is not recomputed if the executable is moved afterwards.
     ''' </summary>
     Public Current_Drive As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location) '設定目前拷貝驅動的磁碟機代號
-    ''' <summary>
-    ''' This is private and starts at 0. It is kept separately from the length of DeviceList, which
-    ''' is always 401.
-    ''' </summary>
     Dim Dev_count As Integer = 0
-    ''' <summary>
-    ''' An array bound of 400 in Visual Basic gives 401 slots, indices 0 through 400. Any index past
-    ''' 400 raises IndexOutOfRangeException, and the array is never resized here.
-    ''' </summary>
     Dim DeviceList(400) As String
 
-    ''' <summary>
-    ''' This is Public and starts at 0. It persists for the whole process, so a value set once stays
-    ''' until some code writes it again.
-    ''' </summary>
     Public OneKeyInstallRun_Flag As Integer = 0
 
     ''' <summary>
@@ -161,10 +135,6 @@ Partial Module Skin_Module
     Public AMD_Catalyst_Control_Center_Exist As Integer = 0
 
 
-    ''' <summary>
-    ''' This is private to the module and starts at 0. Like every field here, it keeps its value
-    ''' across calls rather than restarting per operation.
-    ''' </summary>
     Dim CheckedCount As Integer = 0
     ''' <summary>
     ''' These controls are built once per process, when the module is first accessed, and the same

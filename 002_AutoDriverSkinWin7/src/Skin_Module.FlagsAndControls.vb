@@ -3,9 +3,6 @@ Imports System.Management
 
 Partial Module Skin_Module
 
-    ''' <summary>
-    ''' Public and initialised to an empty string, so code that reads it before assignment sees "".
-    ''' </summary>
     Public SetOSVersion As String = ""
     ''' <summary>
     ''' Count that Change_Location tests against its wrap values 6, 11, 16, 21 and 26. It starts at
@@ -37,10 +34,6 @@ Partial Module Skin_Module
     ''' </summary>
     Public Current_Drive As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
     Dim Dev_count As Integer = 0
-    ''' <summary>
-    ''' VB arrays are declared by upper bound, so this has 401 slots, indices 0 to 400. Writing to
-    ''' index 401 or higher throws IndexOutOfRangeException.
-    ''' </summary>
     Dim DeviceList(400) As String
     Public OneKeyInstallRun_Flag As Integer = 0
     ''' <summary>
@@ -103,9 +96,6 @@ Partial Module Skin_Module
     Public Nvidia_Geforce_Exist As Integer = 0
     Public NIS_Exist As Integer = 0
 
-    ''' <summary>
-    ''' Private to this module. It starts at 0 and is not reset by anything in this file.
-    ''' </summary>
     Dim CheckedCount As Integer = 0
 
 
